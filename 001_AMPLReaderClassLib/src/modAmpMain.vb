@@ -94,7 +94,7 @@ Friend Class modAmpMain
 	Private Declare Sub statistics Lib "amplint.dll" (ByRef stats As AmplReader.statistics, ByVal asl As Int64)
 	Private Declare Sub GetBoundType Lib "amplint.dll" (ByRef BoundType() As Short, ByRef BoundLower() As Double, ByRef BoundUpper() As Double, ByVal asl As Int64)
 	Private Declare Sub GetObjType Lib "amplint.dll" (ByRef ObjType() As Short, ByVal asl As Int64)
-	Private Declare Function ParseFile Lib "amplint.dll" (ByRef sesName As String) As Int64
+	Private Declare Function ParseFile Lib "amplint.dll" (ByVal sesName As String) As Int64
 	Private Declare Function SizeofOgrad Lib "amplint.dll" (ByVal RelNum As Integer, ByVal asl As Int64) As Integer
 	Private Declare Function SizeofCgrad Lib "amplint.dll" (ByVal RelNum As Integer, ByVal asl As Int64) As Integer
 	Private Declare Function GetOgrad Lib "amplint.dll" (ByRef myograd() As Integer, ByVal RelNum As Integer, ByVal asl As Int64) As Integer
@@ -106,6 +106,43 @@ Friend Class modAmpMain
 	Public Declare Function GradVal Lib "amplint.dll" (ByRef ans() As Double, ByVal RelType As Short, ByVal RelNum As Integer, ByRef TestPoint() As Double, ByVal asl As Int64) As Short
 	Public Declare Sub MPRqp_opify Lib "amplint.dll" (ByVal asl As Int64)
 	Public Declare Sub Cleanup Lib "amplint.dll" Alias "cleanup" (ByVal asl As Int64)
+	
+	''' <summary>
+	''' Finds AMPL through settings.cfg, or asks for it and keeps the answer, then launches it. True
+	''' if it was launched.
+	''' </summary>
+	Public Function GetStarted() As Boolean
+		If AMPLPath = "" Then
+			AMPLPath = getFilePath(2)
+			If AMPLPath = "" Then Return False
+			CreateSettingsFile()
+		End If
+		On Error GoTo LaunchFailed
+		Shell(Chr(34) & AMPLPath & Chr(34), AppWinStyle.MinimizedNoFocus)
+		Return True
+LaunchFailed: 
+		Return False
+	End Function
+	
+	''' <summary>
+	''' Asks for the model and data files, has AMPL write the model through genmodel, waits for it
+	''' and reads the model. Returns 1 on success and -1 otherwise.
+	''' </summary>
+	Public Function OpenModel() As Integer
+		Dim idProg As Integer
+		ModelPath = getFilePath(0)
+		If ModelPath = "" Then Return -1
+		DataPath = getFilePath(1)
+		CreateGenmodel()
+		On Error GoTo LaunchFailed
+		idProg = Shell(Chr(34) & AMPLPath & Chr(34) & " " & Chr(34) & ModelPath & Chr(34) & " " & IIf(DataPath = "", "", Chr(34) & DataPath & Chr(34) & " ") & Chr(34) & MyPath & "\genmodel" & Chr(34), AppWinStyle.Hide)
+		Do While IsRunning(idProg)
+			System.Threading.Thread.Sleep(50)
+		Loop 
+		Return GetModel()
+LaunchFailed: 
+		Return -1
+	End Function
 	
 	''' <summary>
 	''' Returns 1 on success and -1 if parsing fails or a name file is missing. The order is
