@@ -26,6 +26,36 @@ Friend Class frmChangeSamplingBehavior
         InitializeComponent()
     End Sub
 
+
+	'Codes this form stores in and compares with Con(): sampling behaviour, region and empirical
+	'shapes, bound types; and the sort form's filter, sort and column indexes.
+	Private Enum barGraph As Short
+		iINCLUDED = c_Enclosure
+		iMAXIMIZE = c_EnclosureLower
+		iMINIMIZE = c_EnclosureUpper
+		iIGNORE = c_Analyze
+		iRANGE_TO_EXP_VAL = c_Ignore
+	End Enum
+	Private Enum RegShape As Short
+		iUpperBound = c_Econv
+		iLowerBound = c_Econc
+		iLo = c_Enotyet
+		iConvex = c_RegionConvex
+	End Enum
+	Private Enum BoundType As Short
+		iInterval = c_Interval
+		iEQup = c_Equality
+	End Enum
+	Private Enum CONSTRAINTGROUP
+		seeSampling = 22
+	End Enum
+	Private Enum SORTTYPE
+		STnumeric = 1
+	End Enum
+	Private NotInheritable Class CONSTRAINTCOLUMNS
+		Public Const effectivenessColumn As Integer = 6
+	End Class
+
     Private Shared m_vb6FormDefInstance As frmChangeSamplingBehavior
     Private Shared m_InitializingDefInstance As Boolean
 
@@ -65,13 +95,13 @@ Friend Class frmChangeSamplingBehavior
         For i = 0 To stats.n_con - 1
             ' Equalities always get iIGNORE here. Only convex constraints and single-bound
             ' interval constraints enter the enclosure, and only those are counted when
-            ' Effectiveness is a numeric "1".
+            ' Effectiveness reads "1.0000".
             If Con(i).BoundType = CType(BoundType.iEQup, Short) Then
                 Con(i).Sampling = CType(barGraph.iIGNORE, Short)
             ElseIf Con(i).RegShape = CType(RegShape.iConvex, Short) Then
                 Con(i).Sampling = CType(barGraph.iINCLUDED, Short)
                 If IsNumeric(Con(i).Effectiveness) Then
-                    If Con(i).Effectiveness = CStr(1) Then
+                    If Con(i).Effectiveness = VB6.Format(1, "0.0000") Then
                         c_count = c_count + 1
                     End If
                 End If
@@ -80,14 +110,14 @@ Friend Class frmChangeSamplingBehavior
                     Case RegShape.iLowerBound
                         Con(i).Sampling = CType(barGraph.iMAXIMIZE, Short)
                         If IsNumeric(Con(i).Effectiveness) Then
-                            If Con(i).Effectiveness = CStr(1) Then
+                            If Con(i).Effectiveness = VB6.Format(1, "0.0000") Then
                                 c_count = c_count + 1
                             End If
                         End If
                     Case RegShape.iUpperBound
                         Con(i).Sampling = CType(barGraph.iMINIMIZE, Short)
                         If IsNumeric(Con(i).Effectiveness) Then
-                            If Con(i).Effectiveness = CStr(1) Then
+                            If Con(i).Effectiveness = VB6.Format(1, "0.0000") Then
                                 c_count = c_count + 1
                             End If
                         End If
@@ -139,19 +169,19 @@ Friend Class frmChangeSamplingBehavior
                 End If
             ElseIf Con(i).RegShape = CType(RegShape.iConvex, Short) Then
                 Con(i).Sampling = CType(barGraph.iINCLUDED, Short)
-                If Con(i).Effectiveness = CStr(1) Then
+                If Con(i).Effectiveness = VB6.Format(1, "0.0000") Then
                     c_count = c_count + 1
                 End If
             ElseIf Con(i).BoundType = CType(BoundType.iInterval, Short) Then
                 Select Case Con(i).EmpShape
                     Case RegShape.iLowerBound
                         Con(i).Sampling = CType(barGraph.iMAXIMIZE, Short)
-                        If Con(i).Effectiveness = CStr(1) Then
+                        If Con(i).Effectiveness = VB6.Format(1, "0.0000") Then
                             c_count = c_count + 1
                         End If
                     Case RegShape.iUpperBound
                         Con(i).Sampling = CType(barGraph.iMINIMIZE, Short)
-                        If Con(i).Effectiveness = CStr(1) Then
+                        If Con(i).Effectiveness = VB6.Format(1, "0.0000") Then
                             c_count = c_count + 1
                         End If
                     Case RegShape.iLo
@@ -218,10 +248,10 @@ Friend Class frmChangeSamplingBehavior
                     MsgBox("Constraint cannot be part of sampling enclosure (equality, or does not have a convex region effect).", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MProbe")
                     Exit Sub
                 End If
-                ' Effectiveness is text, so 100% is matched as the string "1". An interval
+                ' Effectiveness is text, so 100% is matched as the string "1.0000". An interval
                 ' constraint keeps its chosen bound and only gets a warning. Any other constraint
                 ' is moved to iIGNORE.
-                If (Con(GlobalCurrentConstraint).Effectiveness = CStr(1)) Then
+                If (Con(GlobalCurrentConstraint).Effectiveness = VB6.Format(1, "0.0000")) Then
                     If Con(GlobalCurrentConstraint).BoundType = CType(BoundType.iInterval, Short) Then
                         MsgBox("This interval constraint is 100% effective.  The bound selected for the enclosure may cause the 100% effectiveness. If so, the sampling enclosure will itself be infeasible. Consider omitting this constraint from the enclosure set.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MProbe")
                     Else

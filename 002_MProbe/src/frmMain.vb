@@ -400,7 +400,7 @@ ErrHandler:
         ' handling messages meanwhile, so menu handlers can run inside this loop.
         Do While (IsRunning(idx))
 
-            DoEvents()
+            System.Windows.Forms.Application.DoEvents()
         Loop
 
         ' reopen the file and retrieve file number

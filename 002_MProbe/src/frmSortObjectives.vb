@@ -402,7 +402,7 @@ Partial Friend Class frmSortObjectives
         MsgBox("Please select an objective and try this option again")
       Else
         frmProfile.DefInstance.Show()
-        CenterForm(frmProfile.DefInstance)
+        CenterForm()
         frmProfile.DefInstance.BringToFront()
       End If
 

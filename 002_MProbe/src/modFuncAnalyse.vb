@@ -1190,13 +1190,13 @@ retry_1:
                             Else
                                 NumNotSat(tempctr) += 1
                             End If
-                        Case c_belowEnclose
+                        Case c_aboveEnclose
                             If ConVal >= Con(condtr).L_Bound Then
                                 NumSat(tempctr) += 1
                             Else
                                 NumNotSat(tempctr) += 1
                             End If
-                        Case c_aboveEnclose
+                        Case c_belowEnclose
                             If ConVal <= Con(condtr).U_Bound Then
                                 NumSat(tempctr) += 1
                             Else

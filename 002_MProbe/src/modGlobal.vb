@@ -248,6 +248,79 @@ Module modGlobal
     Public Const c_MPL As Short = 3
     Public Const c_MPS As Short = 4
 
+    'Other names of the codes above, as the analysis, workshop and loader code reads them
+    Public Const c_objective As Short = c_Obj
+    Public Const c_constraint As Short = c_Const
+    Public Const c_MaxProblem As Integer = c_Max
+    Public Const c_PlusInfinity As Double = c_Plinfy
+    Public Const c_EqualityConstraint As Short = c_Equality
+    Public Const c_EnclosureUpperLimited As Short = c_LTConst
+    Public Const c_EnclosureLowerLimited As Short = c_GTConst
+    Public Const c_EnclosureBounded As Short = c_Interval
+    'empirical function shapes
+    Public Const c_Constant As Integer = c_Elin
+    Public Const c_AllLinear As Integer = c_EalmostLinBoth
+    Public Const c_ConvexNonNeg As Integer = c_Econv
+    Public Const c_ConvexNonPos As Integer = c_EalmostConv
+    Public Const c_ConcaveNonNeg As Integer = c_Econc
+    Public Const c_ConcaveNonPos As Integer = c_EalmostConc
+    Public Const c_NonConvex As Integer = c_Eboth
+    Public Const c_monincreasing As Integer = c_EalmostLinConvex
+    Public Const c_mondecreasing As Integer = c_EalmostLinConcave
+    Public Const c_NotEnoughPoints As Integer = c_EShapeError
+    Public Const c_TooManyMathErrors As Integer = c_ETooManyMathErrs
+    'region and optimum effects
+    Public Const c_DetermineSample As Integer = c_RegionConvex
+    Public Const c_NotSignificant As Integer = c_RegionAlmost
+    Public Const c_NotEnoughInfo As Integer = c_RegionShapeErrors
+    Public Const c_TooManyErrors As Integer = c_RegionMathErrors
+    Public Const c_ErrorDoingAnalysis As Integer = c_RegionElse
+    Public Const c_alwaysactive As Integer = c_ObjGlobal
+    Public Const c_neveractive As Integer = c_ObjAlmostGlobal
+    'sampling behaviour and redundancy
+    Public Const c_inenclose As Integer = c_Enclosure
+    Public Const c_aboveEnclose As Integer = c_EnclosureLower
+    Public Const c_belowEnclose As Integer = c_EnclosureUpper
+    Public Const c_unsampled As Integer = c_Ignore
+    Public Const c_IsNecessary As Integer = c_Necessary
+    Public Const c_IsWeaklyRedundant As Integer = c_WeaklyRedundant
+    Public Const c_IsRedundant As Integer = c_Redundant
+    'model language, relation and variable types of the loaders
+    Public Const AmplModel As Short = c_AMPL
+    Public Const GamsModel As Short = c_GAMS
+    Public Const ObjType As Short = c_Obj
+    Public Const ConType As Short = c_Const
+    Public Const LessThanType As Short = c_LTConst
+    Public Const GreaterThanType As Short = c_GTConst
+    Public Const RangedType As Short = c_Interval
+    Public Const EqualType As Short = c_Equality
+    Public Const RealType As Short = c_Real
+    Public Const IntType As Short = c_Int
+    Public Const BinaryType As Short = c_Bin
+
+    Public Enum LanguageMode As Short
+        ModeAMPL = c_AMPL
+        ModeGAMS = c_GAMS
+        ModeMPS = c_MPS
+    End Enum
+    Public Enum VariableType As Short
+        c_Integer = c_Int
+        c_Binary = c_Bin
+    End Enum
+    Public Enum VariableConst As Short
+        Integer_Renamed = c_Int
+        Binary = c_Bin
+    End Enum
+    Public Enum VartypeConsts As Short
+        Real = c_Real
+        GenInt = c_Int
+        Binary = c_Bin
+    End Enum
+    Public Enum ObjTypeConsts As Short
+        RedundantWeak = c_WeaklyRedundant
+        Redundant = c_Redundant
+    End Enum
+
 	'----------------------------------------------------------------
 	'This is the DATA GRID DISPLAY record for the changing input values
 	'grid (table) in frmMain.FRM
@@ -932,3 +1005,13 @@ habad: 'the array is not dimensioned
 		FormatNum = VB6.Format(num, "#." & New String("#"c, decimals) & "E+00")
 	End Function
 End Module
+
+Namespace GAMSlib
+	'Relation types as Con().BoundType holds them for every modeling language
+	Public Enum GAMSequ As Short
+		dcLessEqu = c_LTConst
+		dcGreatEqu = c_GTConst
+		dcRange = c_Interval
+		dcEqu = c_Equality
+	End Enum
+End Namespace

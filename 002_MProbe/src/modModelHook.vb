@@ -5,6 +5,24 @@ Imports VB = Microsoft.VisualBasic
 Module modModelHook
 
 	''' <summary>
+	''' The common end of the three model loaders, once stats, Varb (Bound and CurBound), Con and
+	''' Obj are filled: the demo size check, the cross references and starting labels, then the
+	''' menus and the status bar.
+	''' </summary>
+	Sub ModelLoadDone(ByVal modelName As String)
+		If stats.n_con > c_StudentVersionMaxConsts Or stats.n_var > c_StudentVersionMaxVarbs Then DisplayOrderMessage()
+		CrossRef()
+		FinalizeModelData()
+		ModelLoaded = True
+		With frmMain.DefInstance
+			.EnableOpenTraceMenu()
+			.EnableMenus()
+			.DisableGettingAModel()
+			.sbStatus.Panels(0).Text = "Model: " & modelName
+		End With
+	End Sub
+
+	''' <summary>
 	''' Sets the starting shape, sampling and redundancy labels for every loaded constraint,
 	''' objective and variable. The stats counts and the Varb, Con and Obj arrays must already be
 	''' filled.
@@ -137,7 +155,7 @@ Module modModelHook
 				CleanUpAMPL()
 			Case modGlobal.GamsModel
 				CleanUpGAMS()
-			Case modGlobal.mpsmodel
+			Case c_MPS
 				CleanUpMPS()
 		End Select
 
@@ -240,7 +258,7 @@ Module modModelHook
 				End If
 			' For MPS, a RelType other than objective or constraint leaves the code at 0 and ans
 			' unchanged.
-			Case modGlobal.mpsmodel
+			Case c_MPS
 				If RelType = modGlobal.ObjType Then
 					dummy = MPSModel.RowBodyValue(ObjIndexes(RelNum), TestPoint, ans)
 				ElseIf RelType = modGlobal.ConType Then
@@ -286,7 +304,7 @@ Module modModelHook
 				End If
 			Case modGlobal.GamsModel
 				dummy = gamsReader.GetGradient(RelNum, RelType, TestPoint, ans, error_Renamed)
-			Case modGlobal.mpsmodel
+			Case c_MPS
 				If RelType = modGlobal.ObjType Then
 					' MPS rows get no test point, so their gradient is the same at any point.
 					dummy = MPSModel.RowGradient(ObjIndexes(RelNum), ans)
