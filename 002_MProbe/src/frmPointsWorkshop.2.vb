@@ -282,6 +282,57 @@ Partial Friend Class frmPointsWorkshop
 		ShowEditPoint()
         cmdUpdateInfoFrame_Click(cmdUpdateInfoFrame, New System.EventArgs())
 	End Sub
+	''' <summary>
+	''' Runs the grid's handler once more for an edit still in the last cell, stores the point in
+	''' its user-defined slot and returns to info mode with the list showing it.
+	''' </summary>
+	Private Sub ExitEditMode()
+		fgrdEditPoint_CurrentCellChanged(fgrdEditPoint, New System.EventArgs())
+		UpdateOriginalPoint(CurWPoint)
+		Me.Text = "Points Workshop"
+		fraPointModeInfo.Visible = True
+		fraPointModeEdit.Visible = False
+		lblPointTitle.Visible = True
+		cboTitle.Visible = True
+		cboTitleSub.Visible = True
+		lblDescription.Visible = True
+		txtPointDescription.Visible = True
+		cmdTrace.Enabled = True
+		ShowUserDefinedPoint(CurWPointArrayElement)
+	End Sub
+	''' <summary>
+	''' Only user-defined points can be removed. The later points move down one slot, and the list
+	''' then shows the first one left.
+	''' </summary>
+	Private Sub RemovePoint()
+		Dim i As Integer
+		If CurWPointArray <> 3 Then
+			MsgBox("Only user-defined points can be removed.", MsgBoxStyle.Exclamation, "MProbe")
+			Exit Sub
+		End If
+		NumUserDefinedPts = modPointsCalculations.GetNumUserDefinedPts
+		For i = CurWPointArrayElement To NumUserDefinedPts - 2
+			WPointsUserDefined(i) = WPointsUserDefined(i + 1)
+		Next 
+		If NumUserDefinedPts > 1 Then
+			ReDim Preserve WPointsUserDefined(NumUserDefinedPts - 2)
+		Else
+			Erase WPointsUserDefined
+			cboTitleSub.Items.Clear()
+		End If
+		ShowUserDefinedPoint(0)
+	End Sub
+	''' <summary>
+	''' Selects the user-defined list (item 11) and its point number Element. The title handler is
+	''' called directly because an unchanged index raises no event.
+	''' </summary>
+	Private Sub ShowUserDefinedPoint(ByVal Element As Integer)
+		cboTitle.Enabled = False
+		cboTitle.SelectedIndex = 11
+		cboTitle.Enabled = True
+		cboTitle_SelectedIndexChanged(cboTitle, New System.EventArgs())
+		If Element < cboTitleSub.Items.Count Then cboTitleSub.SelectedIndex = Element
+	End Sub
 	Private Sub txtEditPointDescription_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtEditPointDescription.TextChanged
 		' This also fires when ShowEditPoint fills the box, so CurWPoint is rewritten even when
 		' nothing has been typed.

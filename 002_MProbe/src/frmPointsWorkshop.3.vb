@@ -99,6 +99,39 @@ ExitProc:
 		'this is the exit procedure
 	End Sub
 	
+	''' <summary>
+	''' Draws NumLineSeg * NumPtsPerLine points (the sampling setup) uniformly within the temp
+	''' bounds, compares each with the point closest to feasibility and the best found points, and
+	''' then reports which of those were replaced.
+	''' </summary>
+	Private Sub RandomWPointSampling()
+		Dim aWPoint As WPoint
+		Dim NumPoints, i, j As Integer
+		
+		If Not PointsFoundBefore Then InitializeClosestToFeas()
+		ResetComparisonCounts()
+		NumPoints = NumLineSeg * NumPtsPerLine
+		frmProgress.DefInstance.Show()
+		frmProgress.DefInstance.Text = "Progress: Random Sampling"
+		frmProgress.DefInstance.BringToFront()
+		For j = 1 To NumPoints
+			frmProgress.DefInstance.lblMessage.Text = "Point " & CStr(j) & " of " & CStr(NumPoints) & "."
+			System.Windows.Forms.Application.DoEvents()
+			' A fresh point each time, because a point that is kept keeps its coordinate array.
+			EmptyWPoint(aWPoint)
+			aWPoint.Valid = True
+			For i = 0 To stats.n_var - 1
+				aWPoint.Coordinates(i) = Varb(i).CurBound.lwr + Rnd() * (Varb(i).CurBound.upr - Varb(i).CurBound.lwr)
+			Next 
+			CompareToOtherPts(aWPoint)
+			If frmProgress.DefInstance.StopNow Then Exit For
+		Next 
+		frmProgress.DefInstance.StopNow = True
+		frmProgress.DefInstance.Close()
+		ComparisonReport_MultiplePoint(True)
+		frmPointsWorkshop_Activated(Me, New System.EventArgs())
+	End Sub
+	
 	
 	Private Sub cboShowOnly_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboShowOnly.SelectedIndexChanged
 		If AutoSelect Then cmdShowOnly_Click(cmdShowOnly, New System.EventArgs())

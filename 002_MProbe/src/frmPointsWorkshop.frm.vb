@@ -210,10 +210,10 @@ Partial Friend Class frmPointsWorkshop
             Case 3 'add to user-defined points list
                 AddToUserDefdPtsList()
             Case 4 'read point from file
-                ' A negative return from ReadWPointFromFile means the read succeeded. InPoint is
-                ' only stored in that case.
+                ' A positive return from ReadWPointFromFile (the number of points in the file)
+                ' means the read succeeded. InPoint is only stored in that case.
                 ActionSuccessful = ReadWPointFromFile(InPoint)
-                If ActionSuccessful < 0 Then
+                If ActionSuccessful > 0 Then
                     NumUserDefinedPts = GetNumUserDefinedPts()
                     ' The array's upper bound grows to NumUserDefinedPts, and the new point takes
                     ' that last slot.
@@ -234,7 +234,7 @@ Partial Friend Class frmPointsWorkshop
                     End If
                     CurWPointArray = 3
                     CurWPointArrayElement = NumUserDefinedPts
-                    cboTitleSub.SelectedIndex = NumUserDefinedPts - 1
+                    cboTitleSub.SelectedIndex = NumUserDefinedPts
                 End If
             Case 5 'write point to file
                 WritePointToFile(CurWPoint.Coordinates, CurWPoint.name, CurWPoint.description)
@@ -346,6 +346,59 @@ Partial Friend Class frmPointsWorkshop
 
     Private Sub cmdWritePointToFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdWritePointToFile.Click
         WritePointToFile(CurWPoint.Coordinates, CurWPoint.name, CurWPoint.description)
+    End Sub
+
+    ''' <summary>
+    ''' In edit mode the values read from a file replace those of the point being edited.
+    ''' </summary>
+    Private Sub cmdReadPtFromFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReadPtFromFile.Click
+        Dim InPoint As WPoint
+        If ReadWPointFromFile(InPoint) > 0 Then
+            CurWPoint.Coordinates = InPoint.Coordinates
+            CurWPoint.SINFNINFValid = False
+            CurWPoint.FuncErrListsValid = False
+            CurWPoint.GradientValid = False
+            ShowEditPoint()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Traces the current point: its name, description, SINF/NINF and objective value as shown,
+    ''' then each variable's value and its positions within the temp and the original bounds.
+    ''' </summary>
+    Private Sub cmdTrace_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdTrace.Click
+        Dim j As Integer
+        If Not CurWPoint.Valid OrElse Not PreTraceChecksOK() Then Exit Sub
+        TraceLine()
+        TraceString("|     Point: " & CurWPoint.name)
+        TraceString("|     " & CurWPoint.description)
+        TraceString("|     SINF: " & lblSINF.Text & "   NINF: " & lblNINF.Text & "   Sel. obj. value: " & lblSelObjVal.Text)
+        TraceString("|")
+        TraceString("|     " & GetTraceString("variable", 21) & GetTraceString("value", 26) & GetTraceString("tmp bnd position", 18) & "org bnd position")
+        For j = 0 To stats.n_var - 1
+            TraceString("|     " & GetTraceString(Varb(j).name, 21) & GetTraceString(CStr(CurWPoint.Coordinates(j)), 26) _
+                        & GetTraceString(getTmpBndPositionString(j), 18) & getOrgBndPositionString(j))
+        Next j
+        TraceLine()
+    End Sub
+
+    ''' <summary>
+    ''' The grid commits an edited value when the current cell moves. A value in column 3 of
+    ''' lastRow that differs from lastValue goes into the point, for the variable numbered in
+    ''' column 1, on a copy of the coordinates so that the saved point (Undo) and the point's
+    ''' source keep theirs. The new cell's row and value become lastRow and lastValue.
+    ''' </summary>
+    Private Sub fgrdEditPoint_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrdEditPoint.CurrentCellChanged
+        If fgrdEditPoint.DataSource Is Nothing OrElse lastRow >= EdPntTable.DefaultView.Count Then Exit Sub
+        If CDbl(fgrdEditPoint.Item(lastRow, 3)) <> lastValue Then
+            CurWPoint.Coordinates = CType(CurWPoint.Coordinates.Clone(), Double())
+            CurWPoint.Coordinates(CInt(fgrdEditPoint.Item(lastRow, 1))) = CDbl(fgrdEditPoint.Item(lastRow, 3))
+            CurWPoint.SINFNINFValid = False
+            CurWPoint.FuncErrListsValid = False
+            CurWPoint.GradientValid = False
+        End If
+        lastRow = fgrdEditPoint.CurrentCell.RowNumber
+        lastValue = CDbl(fgrdEditPoint.Item(lastRow, 3))
     End Sub
 
     ''' <summary>

@@ -169,6 +169,7 @@ Partial Class frmProfile
         Me.grphProfile.DataSource = Nothing
         Me.grphProfile.Location = New System.Drawing.Point(88, 24)
         Me.grphProfile.Name = "grphProfile"
+        Me.grphProfile.chartType = MSChart20Lib.VtChChartType.VtChChartType2dLine
         Me.grphProfile.OcxState = CType(resources.GetObject("grphProfile.OcxState"), System.Windows.Forms.AxHost.State)
         Me.grphProfile.Size = New System.Drawing.Size(465, 369)
         Me.grphProfile.TabIndex = 44

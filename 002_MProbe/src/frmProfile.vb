@@ -784,6 +784,62 @@ Partial Friend Class frmProfile
         End If
     End Sub
 
+    ''' <summary>
+    ''' Point A becomes the Points Workshop's current point at this function's variables, and the
+    ''' manual option is checked so that the next plot starts from it.
+    ''' </summary>
+    Private Sub setPointAFromPtsWS()
+        If CurWPoint.Valid Then
+            getPointsWorkshopPoint(PointA)
+            UpDateCol(3)
+            optAStaticMan.Checked = True
+        Else
+            MsgBox("The Points Workshop has no valid current point.", vbExclamation, "MProbe")
+        End If
+    End Sub
+
+    Private Sub setPointBFromPtsWS()
+        If CurWPoint.Valid Then
+            getPointsWorkshopPoint(PointB)
+            UpDateCol(4)
+            optBManual.Checked = True
+        Else
+            MsgBox("The Points Workshop has no valid current point.", vbExclamation, "MProbe")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads a point file (ReadPointFromFile) into EndPoint at this function's variables. False
+    ''' when nothing was read.
+    ''' </summary>
+    Private Function ReadEndPoint(ByRef EndPoint() As Double) As Boolean
+        Dim idx As Integer
+        Dim tmpPoint(stats.n_var - 1) As Double
+        If ReadPointFromFile(tmpPoint, "", "") > 0 Then
+            For idx = 0 To LastVar
+                EndPoint(idx) = tmpPoint(MyVariable(idx))
+            Next idx
+            ReadEndPoint = True
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Joined in New; the manual option is checked so that the next plot starts from the point.
+    ''' </summary>
+    Private Sub cmdReadPointA_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        If ReadEndPoint(PointA) Then
+            UpDateCol(3)
+            optAStaticMan.Checked = True
+        End If
+    End Sub
+
+    Private Sub cmdReadPointB_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        If ReadEndPoint(PointB) Then
+            UpDateCol(4)
+            optBManual.Checked = True
+        End If
+    End Sub
+
 
     ''' <summary>
     ''' This fills a point with one entry per problem variable. Variables outside the current

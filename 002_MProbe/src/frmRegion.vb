@@ -192,7 +192,7 @@ Friend Class frmRegion
 
 	Private Sub cmdShowIgnoredConstraints_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdShowIgnoredConstraints.Click
         frmSortConstraints.DefInstance.Show()
-        frmSortConstraints.DefInstance.cboShowOnly.SelectedIndex = 20
+        frmSortConstraints.DefInstance.cboShowOnly.SelectedIndex = 21
         frmSortConstraints.DefInstance.chkReverse.CheckState = System.Windows.Forms.CheckState.Unchecked
         frmSortConstraints.DefInstance.cmdShowOnly_Click(frmSortConstraints.DefInstance.cmdShowOnly, New System.EventArgs())
         frmSortConstraints.DefInstance.BringToFront()

@@ -20,6 +20,98 @@ Module modAmplHook
 	Private WarningFlag As Boolean
 
 	''' <summary>
+	''' File > Start AMPL (retrieve False: AMPL is launched first) and File > Retrieve AMPL Model
+	''' (True): the reader asks for the model and data files and has AMPL translate them. A failed
+	''' step leaves no model loaded and says so.
+	''' </summary>
+	Public Sub GetStarted(ByVal retrieve As Boolean)
+		amplReader = New AMPLReaderClassLib.AmplReader
+		amplReader.Init()
+		If Not retrieve Then
+			If amplReader.StartAMPL() <> CInt(True) Then
+				CleanUpAMPL()
+				MsgBox("AMPL could not be started.", MsgBoxStyle.Exclamation, "MProbe")
+				Exit Sub
+			End If
+		End If
+		If amplReader.OpenAMPLModel() <> 1 Then
+			CleanUpAMPL()
+			MsgBox("No AMPL model was loaded: no model file was chosen, or AMPL could not translate it.", MsgBoxStyle.Exclamation, "MProbe")
+			Exit Sub
+		End If
+		retrieveData()
+		ModelLoadDone("AMPL")
+	End Sub
+
+	''' <summary>
+	''' Copies the reader's statistics, variables, constraints and objectives into stats, Varb, Con
+	''' and Obj; CrossRef counts the variable types afterwards.
+	''' </summary>
+	Private Sub retrieveData()
+		Dim I As Integer
+
+		amplReader.GetStats(amplStats)
+		With amplStats
+			stats.n_var = .n_var
+			stats.nbv = .nbv
+			stats.niv = .niv
+			stats.n_con = .n_con
+			stats.n_obj = .n_obj
+			stats.nlo = .nlo
+			stats.nranges = .nranges
+			stats.nlc = .nlc
+			stats.nlnc = .nlnc
+			stats.nlvb = .nlvb
+			stats.nlvbi = .nlvbi
+			stats.nlvc = .nlvc
+			stats.nlvci = .nlvci
+			stats.nlvo = .nlvo
+			stats.nlvoi = .nlvoi
+			stats.lnc = .lnc
+			stats.nzc = .nzc
+			stats.nzo = .nzo
+			stats.maxrownamelen = .maxrownamelen
+			stats.maxcolnamelen = .maxcolnamelen
+		End With
+
+		ReDim Varb(stats.n_var)
+		ReDim Con(stats.n_con)
+		ReDim Obj(stats.n_obj)
+		For I = 0 To stats.n_var - 1
+			With Varb(I)
+				amplReader.GetVarbName(I, .name)
+				amplReader.GetVarbType(I, .Type)
+				amplReader.GetVarbLBound(I, .Bound.lwr)
+				amplReader.GetVarbUBound(I, .Bound.upr)
+				' As for GAMS: an infinite bound becomes the program's infinity in Bound and CurBound.
+				If .Bound.upr >= c_Plinfy Then WarningFlag = True : .Bound.upr = posSInfinity
+				If .Bound.lwr <= -c_Plinfy Then WarningFlag = True : .Bound.lwr = negSInfinity
+				.CurBound = .Bound
+			End With
+		Next
+		For I = 0 To stats.n_con - 1
+			With Con(I)
+				amplReader.GetConName(I, .name)
+				amplReader.GetConType(I, .BoundType)
+				amplReader.GetConLBound(I, .L_Bound)
+				amplReader.GetConUBound(I, .U_Bound)
+				amplReader.GetConShape(I, .AlgShape)
+				amplReader.GetConNumVarbs(I, .NumVars)
+				amplReader.GetConVarbs(I, .VarNum)
+			End With
+		Next
+		For I = 0 To stats.n_obj - 1
+			With Obj(I)
+				amplReader.GetObjName(I, .name)
+				amplReader.GetObjSense(I, .BoundType)
+				amplReader.GetObjShape(I, .AlgShape)
+				amplReader.GetObjNumVarbs(I, .NumVars)
+				amplReader.GetObjVarbs(I, .VarNum)
+			End With
+		Next
+	End Sub
+
+	''' <summary>
 	''' Each field is an integer lwr/upr pair taken from IntBoundStruct.
 	''' </summary>
 	Public Structure VarTypeStruct

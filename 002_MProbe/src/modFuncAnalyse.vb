@@ -592,7 +592,7 @@ Module modFuncAnalyse
                 Point0(varctr) = Varb(varctr).CurBound.lwr + Rnd() * (Varb(varctr).CurBound.upr - Varb(varctr).CurBound.lwr)
             Next
             Call ConstraintConsensusMethod(Point0, BoundLimited, Breakout, varctr)
-            If Breakout Or frmProgress.DefInstance.StopNow Or StopAndExit Then Exit For
+            If Breakout Or frmProgress.DefInstance.StopNow Or modBoxApproxFeasRegion.StopAndExit Then Exit For
         Next m
 
 

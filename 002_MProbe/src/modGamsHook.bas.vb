@@ -2,6 +2,36 @@ Option Strict Off
 Option Explicit On
 Module modGamsHook
 	
+	''' <summary>
+	''' The program's infinite bounds; the MPS loader uses them too.
+	''' </summary>
+	Public Const posSInfinity As Double = c_Plinfy
+	Public Const negSInfinity As Double = -c_Plinfy
+	''' <summary>
+	''' The reader's infinity: a variable bound at or beyond it is unbounded.
+	''' </summary>
+	Private Const realPositiveInfinityGams As Double = GAMSFileReaderNET.GAMSModel.Infinity
+	Private Const realNegativeInfinityGams As Double = -GAMSFileReaderNET.GAMSModel.Infinity
+	
+	''' <summary>
+	''' File > Retrieve GAMS Model: reads the chosen file. A file that cannot be read leaves no
+	''' model loaded and says why.
+	''' </summary>
+	Public Sub GetStarted()
+		Dim fileName As String
+		fileName = getFilePath(0, "Retrieve GAMS Model", "GAMS models (*.gms)|*.gms|All files (*.*)|*.*")
+		If fileName = "" Then Exit Sub
+		gamsReader = New GAMSFileReaderNET.GAMSModel
+		Try
+			gamsReader.Open(fileName)
+		Catch ex As Exception
+			gamsReader = Nothing
+			MsgBox("The GAMS model " & fileName & " could not be read." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "MProbe")
+			Exit Sub
+		End Try
+		retrieveData()
+		ModelLoadDone(System.IO.Path.GetFileName(fileName))
+	End Sub
 	
 	''' <summary>
 	''' Nothing in this module sets this back to False.

@@ -10,6 +10,76 @@ Module modMPSHook
 	End Sub
 
 	''' <summary>
+	''' File > Retrieve MPS Model: reads the chosen file and fills stats, Varb, Con and Obj. Every
+	''' row is linear and every objective is minimized, as MPS states no sense. A malformed file
+	''' leaves no model and says why.
+	''' </summary>
+	Sub GetStarted()
+		Dim i As Integer
+		Dim path As String = getFilePath(0, "Retrieve MPS Model", "MPS files (*.mps)|*.mps|All files (*.*)|*.*")
+		If path = "" Then Exit Sub
+
+		MPSModel = New MPSfileReader.LPModel
+		Try
+			MPSModel.ReadMPS(path)
+		Catch ex As FormatException
+			MPSModel = Nothing
+			MsgBox("The MPS file could not be read." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+			Exit Sub
+		End Try
+
+		stats.n_var = MPSModel.NumberOfColumns
+		stats.n_con = countConstraints()
+		stats.n_obj = countObjectives()
+		stats.nzc = getNonZerosCon()
+		stats.nzo = getNonZerosObj()
+		ReDim Varb(stats.n_var - 1)
+		ReDim Con(stats.n_con - 1)
+		ReDim Obj(stats.n_obj - 1)
+
+		For i = 0 To stats.n_var - 1
+			Varb(i).name = MPSModel.ColName(i)
+			Varb(i).Type = getColType(i)
+			If Varb(i).Type = modGlobal.BinaryType Then stats.nbv = stats.nbv + 1
+			If Varb(i).Type = modGlobal.IntType Then stats.niv = stats.niv + 1
+			Varb(i).Bound.lwr = finiteBound(MPSModel.ColLowerBound(i))
+			Varb(i).Bound.upr = finiteBound(MPSModel.ColUpperBound(i))
+			Varb(i).CurBound = Varb(i).Bound
+			getVariableConstraintInfo(i)
+		Next i
+
+		For i = 0 To stats.n_con - 1
+			Con(i).name = MPSModel.RowName(ConIndexes(i))
+			Con(i).BoundType = getConBoundType(ConIndexes(i))
+			If Con(i).BoundType = modGlobal.RangedType Then stats.nranges = stats.nranges + 1
+			Con(i).L_Bound = finiteBound(MPSModel.RowLowerBound(ConIndexes(i)))
+			Con(i).U_Bound = finiteBound(MPSModel.RowUpperBound(ConIndexes(i)))
+			Con(i).AlgShape = 9 'linear
+			getConstraintVariableInfo(i)
+		Next i
+
+		For i = 0 To stats.n_obj - 1
+			Obj(i).name = MPSModel.RowName(ObjIndexes(i))
+			Obj(i).BoundType = c_Min
+			Obj(i).AlgShape = 9 'linear
+			getObjectiveVariableInfo(i)
+		Next i
+
+		modModelHook.ModelLoadDone(MPSModel.Name)
+	End Sub
+
+	''' <summary>
+	''' A bound at or beyond posSInfinity or negSInfinity (the reader's infinities included) is
+	''' replaced by it and WarningFlag is raised, as modGamsHook does.
+	''' </summary>
+	Private Function finiteBound(ByVal bound As Double) As Double
+		finiteBound = bound
+		If bound >= posSInfinity Then finiteBound = posSInfinity
+		If bound <= negSInfinity Then finiteBound = negSInfinity
+		If finiteBound <> bound Then WarningFlag = True
+	End Function
+
+	''' <summary>
 	''' Every row whose type is not N is a constraint. ConIndexes maps constraint number to MPS row
 	''' index. For example, rows N,L,G,N give ConIndexes {1,2}.
 	''' </summary>

@@ -219,7 +219,7 @@ Module modModelHook
 
 	''' <summary>
 	''' Return codes differ by language. AMPL returns -1 on success and 0 on failure. GAMS and MPS
-	''' pass their code through, and a negative code means failure. On failure ans is set to 0.
+	''' pass their code through, and any code but -1 means failure. On failure ans is set to 0.
 	''' </summary>
 	Function MPrFuncVal(ByRef ans As Double, ByVal RelType As Short, ByVal RelNum As Integer, ByRef TestPoint() As Double) As Short
 
@@ -253,18 +253,17 @@ Module modModelHook
 				End If
 			Case modGlobal.GamsModel
 				dummy = gamsReader.GetFuncVal(RelNum, RelType, TestPoint, ans)
-				If dummy < 0 Then
+				If dummy <> -1 Then
 					ans = 0
 				End If
-			' For MPS, a RelType other than objective or constraint leaves the code at 0 and ans
-			' unchanged.
+			' For MPS, a RelType other than objective or constraint leaves the code at 0 (failure).
 			Case c_MPS
 				If RelType = modGlobal.ObjType Then
 					dummy = MPSModel.RowBodyValue(ObjIndexes(RelNum), TestPoint, ans)
 				ElseIf RelType = modGlobal.ConType Then
 					dummy = MPSModel.RowBodyValue(ConIndexes(RelNum), TestPoint, ans)
 				End If
-				If dummy < 0 Then
+				If dummy <> -1 Then
 					ans = 0
 				End If
 

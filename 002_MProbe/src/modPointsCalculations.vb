@@ -347,7 +347,7 @@ Module modPointsCalculations
 		'blindly redeclaring a dynamic array will erase old data.  To prevent this,
 		'get the number of points it has.  If there are no points, then it cannot be
 		'preserved and it will never be able to be redimmed.
-		GetNumUserDefinedPts = UBound(WPointsUserDefined)
+		GetNumUserDefinedPts = UBound(WPointsUserDefined) + 1
 		Exit Function
 err_Renamed: 
 		GetNumUserDefinedPts = 0
@@ -393,6 +393,124 @@ err_Renamed:
 		Next Index
 		'inserts the token
 		Token(0) = NewToken
+	End Sub
+	
+	''' <summary>
+	''' The file types offered by the point file dialogs.
+	''' </summary>
+	Private Const c_PointFileFilter As String = "Point files (*.pnt)|*.pnt|All files (*.*)|*.*"
+	
+	''' <summary>
+	''' Asks for a point file and reads its first entry into aPoint (n_var values). An entry starts
+	''' at a line "Candidate = name", may have a line "Description = text", and gives values as
+	''' name=value tokens (GetTokens), several to a line if wished; "name = value" is read too, and
+	''' a pair broken at a line end goes on in the next line. A variable the entry leaves out takes
+	''' its only finite bound, or 0 with none; those with both bounds finite are set in
+	''' frmPointVarValuesNotSpecified. Returns the number of entries in the file, or -1 when no
+	''' file is chosen, -2 when it cannot be opened, -3 when it holds no entry with a value.
+	''' </summary>
+	Public Function ReadPointFromFile(ByRef aPoint() As Double, ByRef PtName As String, ByRef PtDescription As String) As Short
+		Dim FileName, TextLine, Carry As String
+		Dim Tokens() As String
+		Dim VarsFound(stats.n_var - 1) As Boolean
+		Dim NumPtsFound As Short
+		Dim FileNum, NumValues, NumMissing, i, j, k As Integer
+		Dim Value As Double
+		
+		FileName = getFilePath(0, "Read Point From File", c_PointFileFilter)
+		If FileName = "" Then
+			ReadPointFromFile = -1
+			Exit Function
+		End If
+		FileNum = FreeFile()
+		On Error GoTo NotOpened
+		FileOpen(FileNum, FileName, OpenMode.Input)
+		On Error GoTo 0
+		Carry = ""
+		Do While Not EOF(FileNum)
+			TextLine = LineInput(FileNum)
+			If VB.Left(TextLine, 12) = "Candidate = " Then
+				NumPtsFound = NumPtsFound + 1
+				If NumPtsFound = 1 Then PtName = Mid(TextLine, 13)
+			ElseIf NumPtsFound = 1 And VB.Left(TextLine, 14) = "Description = " Then
+				PtDescription = Mid(TextLine, 15)
+			ElseIf NumPtsFound = 1 And Trim(TextLine) <> "" Then
+				Tokens = GetTokens(TextLine)
+				If Carry <> "" Then InsertToken(Carry, Tokens)
+				Carry = ""
+				For k = 0 To UBound(Tokens)
+					j = InStr(Tokens(k), "=")
+					' A name, a lone "=" or a "name=" is joined to the token after it.
+					If j = 0 Or VB.Right(Tokens(k), 1) = "=" Then
+						If k = UBound(Tokens) Then
+							Carry = Tokens(k)
+						Else
+							Tokens(k + 1) = Tokens(k) & Tokens(k + 1)
+						End If
+					ElseIf Double.TryParse(Mid(Tokens(k), j + 1), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Value) Then
+						For i = 0 To stats.n_var - 1
+							If Varb(i).name = VB.Left(Tokens(k), j - 1) Then
+								aPoint(i) = Value
+								VarsFound(i) = True
+								NumValues = NumValues + 1
+							End If
+						Next i
+					End If
+				Next k
+			End If
+		Loop
+		FileClose(FileNum)
+		If NumValues = 0 Then
+			ReadPointFromFile = -3
+			Exit Function
+		End If
+		
+		For i = 0 To stats.n_var - 1
+			If Not VarsFound(i) Then
+				If Math.Abs(Varb(i).Bound.lwr) < c_Plinfy And Math.Abs(Varb(i).Bound.upr) < c_Plinfy Then
+					NumMissing = NumMissing + 1
+				Else
+					If Math.Abs(Varb(i).Bound.lwr) < c_Plinfy Then
+						aPoint(i) = Varb(i).Bound.lwr
+					ElseIf Math.Abs(Varb(i).Bound.upr) < c_Plinfy Then
+						aPoint(i) = Varb(i).Bound.upr
+					Else
+						aPoint(i) = 0
+					End If
+					VarsFound(i) = True
+				End If
+			End If
+		Next i
+		If NumMissing > 0 Then
+			frmPointVarValuesNotSpecified.DefInstance.setVarFoundList(VarsFound, aPoint)
+			frmPointVarValuesNotSpecified.DefInstance.ShowDialog()
+			frmPointVarValuesNotSpecified.DefInstance.getFixedPoint(aPoint)
+		End If
+		ReadPointFromFile = NumPtsFound
+		Exit Function
+NotOpened: 
+		ReadPointFromFile = -2
+	End Function
+	
+	''' <summary>
+	''' Asks for a file name and writes the point as one entry that ReadPointFromFile reads back:
+	''' "Candidate = name", "Description = text" (line breaks become blanks), then a name=value
+	''' line per variable, the value in round-trip form.
+	''' </summary>
+	Public Sub WritePointToFile(ByRef Coords() As Double, ByRef PtName As String, ByRef PtDescription As String)
+		Dim FileName As String
+		Dim FileNum, i As Integer
+		
+		FileName = getFilePath(1, "Write Point To File", c_PointFileFilter)
+		If FileName = "" Then Exit Sub
+		FileNum = FreeFile()
+		FileOpen(FileNum, FileName, OpenMode.Output)
+		PrintLine(FileNum, "Candidate = " & PtName)
+		PrintLine(FileNum, "Description = " & Replace(PtDescription & "", vbCrLf, " "))
+		For i = 0 To stats.n_var - 1
+			PrintLine(FileNum, Varb(i).name & "=" & Coords(i).ToString("R", Globalization.CultureInfo.InvariantCulture))
+		Next i
+		FileClose(FileNum)
 	End Sub
 	
 	Private Sub NewClosestToFeas(ByRef aWPoint As WPoint)

@@ -185,6 +185,8 @@ Module modShrinkBox
             ' Windows only widen as j grows, so once no variable is clipped, a larger j cannot
             ' clip either.
             If Not HasPass Then 'This shrinkage will have no effect on the variables in the constraint
+                ' The whole ranges are then the largest interval, so nothing is clamped.
+                digits = 0
                 Exit For
             Else
                 NumPass = 0
@@ -235,7 +237,8 @@ Module modShrinkBox
                 End Select
             End If
         Next j
-        ' When digits is 0 no window passed, and the bounds stay as they are. Otherwise the
+        ' When digits is 0 no window passed or the windows grew to the whole ranges, and the
+        ' bounds stay as they are. Otherwise the
         ' passing window is applied: digits 3 clips [-500, 800] to [-100, 100].
         If digits > 0 Then
             shrink = 10 ^ (digits - 1)
@@ -390,6 +393,107 @@ Module modShrinkBox
                 End If
             Next i
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Stages 1 to 3 of Tighten Bounds, CutTightenAllBounds being stage 4. Each stage runs over the
+    ''' constraints that sampling does not ignore (Sampling 43): GetNucleus clamps very wide ranges
+    ''' around zero, LinearInterval applies the linear limits, and ActiveInterval the sampled ones.
+    ''' Shows frmProgress, which CutTightenAllBounds closes; a stop request skips what is left.
+    ''' </summary>
+    Public Sub IntervalTighten()
+        Dim StageName() As String = {"", "find a nucleus of wide ranges.", "linear limits.", "sampled intervals."}
+        Dim stage, ThisCon, i As Integer
+        frmProgress.DefInstance.Show()
+        ReDim VLo(stats.n_var - 1)
+        ReDim VUp(stats.n_var - 1)
+        For stage = 1 To 3
+            With frmProgress.DefInstance
+                .Text = "Tighten bounds (" & stage & " of 4): " & StageName(stage)
+                .progRegionAnalysis.Minimum = 0
+                .progRegionAnalysis.Maximum = stats.n_con
+                .BringToFront()
+            End With
+            For i = 0 To stats.n_var - 1
+                VLo(i) = Varb(i).CurBound.lwr
+                VUp(i) = Varb(i).CurBound.upr
+            Next i
+            For ThisCon = 0 To stats.n_con - 1
+                frmProgress.DefInstance.progRegionAnalysis.Value = ThisCon
+                System.Windows.Forms.Application.DoEvents()
+                If frmProgress.DefInstance.StopNow Then Exit Sub
+                If Con(ThisCon).Sampling <> 43 Then
+                    Select Case stage
+                        Case 1
+                            GetNucleus(ThisCon)
+                        Case 2
+                            LinearInterval(ThisCon)
+                        Case 3
+                            ActiveInterval(ThisCon)
+                    End Select
+                End If
+            Next ThisCon
+        Next stage
+        ' Stage 3 samples every constraint in the same ranges and narrows VLo and VUp; an empty
+        ' intersection leaves the variable as it was.
+        For i = 0 To stats.n_var - 1
+            If VLo(i) <= VUp(i) Then
+                Varb(i).CurBound.lwr = VLo(i)
+                Varb(i).CurBound.upr = VUp(i)
+            End If
+        Next i
+    End Sub
+
+    ''' <summary>
+    ''' Draws NumLineSeg * NumPtsPerLine points in the current ranges of ThisCon's variables.
+    ''' IntervalUpdate grows the hull of the points that meet each side of the constraint, and the
+    ''' linear steps of EstimateActiveBounds from every point widen it outward (to ±1e10 where the
+    ''' constraint has no bound on that side or the variable has no effect). VLo and VUp are
+    ''' narrowed to the hull of both sides.
+    ''' </summary>
+    Private Sub ActiveInterval(ByRef ThisCon As Integer)
+        Dim n As Integer = Con(ThisCon).NumVars
+        Dim GuessLo(n - 1), GuessUp(n - 1) As Double
+        Dim ThisPoint(stats.n_var - 1) As Double
+        Dim LHS, lo, up As Double
+        Dim i, k, myvar As Integer
+        ReDim CVLTLo(n - 1)
+        ReDim CVLTUp(n - 1)
+        ReDim CVGTLo(n - 1)
+        ReDim CVGTUp(n - 1)
+        For i = 0 To n - 1
+            CVLTLo(i) = 10000000000.0#
+            CVGTLo(i) = 10000000000.0#
+            CVLTUp(i) = -10000000000.0#
+            CVGTUp(i) = -10000000000.0#
+        Next i
+        For k = 1 To NumLineSeg * NumPtsPerLine
+            For i = 0 To n - 1
+                myvar = Con(ThisCon).VarNum(i)
+                ThisPoint(myvar) = Varb(myvar).CurBound.lwr + Rnd() * (Varb(myvar).CurBound.upr - Varb(myvar).CurBound.lwr)
+            Next i
+            If SnapDiscreteVariables Then
+                SnapThisPoint(ThisPoint)
+            End If
+            If MPrFuncVal(LHS, 1, ThisCon, ThisPoint) < 0 Then
+                IntervalUpdate(ThisCon, ThisPoint, LHS)
+                EstimateActiveBounds(ThisCon, ThisPoint, LHS, GuessLo, GuessUp)
+                For i = 0 To n - 1
+                    If GuessLo(i) < CVGTLo(i) Then CVGTLo(i) = GuessLo(i)
+                    If GuessUp(i) > CVLTUp(i) Then CVLTUp(i) = GuessUp(i)
+                Next i
+            End If
+        Next k
+        For i = 0 To n - 1
+            myvar = Con(ThisCon).VarNum(i)
+            lo = System.Math.Min(CVLTLo(i), CVGTLo(i))
+            up = System.Math.Max(CVLTUp(i), CVGTUp(i))
+            ' Empty when no point could be evaluated.
+            If lo <= up Then
+                If lo > VLo(myvar) Then VLo(myvar) = lo
+                If up < VUp(myvar) Then VUp(myvar) = up
+            End If
+        Next i
     End Sub
 
     Public Sub CutTightenAllBounds()

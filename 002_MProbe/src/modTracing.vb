@@ -6,6 +6,17 @@ Module modTracing
 	'    TRACING SUPPORT
 	' ================================================================
 	
+	''' <summary>
+	''' Opens sFile for Append as the trace file and keeps its number and name. An empty name leaves
+	''' no trace file open (TraceFileName stays "").
+	''' </summary>
+	Sub FileOpener(ByRef sFile As String)
+		If sFile = "" Then Exit Sub
+		TraceFileNum = FreeFile()
+		FileOpen(TraceFileNum, sFile, OpenMode.Append, OpenAccess.Default, OpenShare.Shared)
+		TraceFileName = sFile
+	End Sub
+	
 	Function PreTraceChecksOK() As Boolean
 		' Returns TRUE if OK to trace
 		
