@@ -233,8 +233,10 @@ Partial Friend Class frmPointsWorkshop
                         FillcboTitleSub()
                     End If
                     CurWPointArray = 3
-                    CurWPointArrayElement = NumUserDefinedPts
-                    cboTitleSub.SelectedIndex = NumUserDefinedPts
+                    ' Refilling the list ran ShowNumPoints, which recounted NumUserDefinedPts, so
+                    ' the new point is number NumUserDefinedPts - 1.
+                    CurWPointArrayElement = NumUserDefinedPts - 1
+                    cboTitleSub.SelectedIndex = NumUserDefinedPts - 1
                 End If
             Case 5 'write point to file
                 WritePointToFile(CurWPoint.Coordinates, CurWPoint.name, CurWPoint.description)

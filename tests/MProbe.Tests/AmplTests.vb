@@ -31,6 +31,9 @@ Public Class AmplTests
 
 	Public Sub New()
 		Environment.CurrentDirectory = Folder
+		For Each stale As String In IO.Directory.GetFiles(Folder, "AMPLMOD.*")
+			IO.File.Delete(stale)
+		Next
 		IO.File.WriteAllText(ModelFile, Model)
 		IO.File.WriteAllText(DataFile, "data;" & vbLf & "param cap := 12;" & vbLf)
 	End Sub
@@ -48,7 +51,7 @@ Public Class AmplTests
 	Private Shared Sub Retrieve(ParamArray answers() As String)
 		KnowAmpl()
 		ModalAnswers.Queue(answers)
-		frmMain.DefInstance.mnuFileOpenAmpl_Click(Nothing, EventArgs.Empty)
+		frmMain.DefInstance.mnuFileOpenAmpl.PerformClick()
 	End Sub
 
 	<Fact>

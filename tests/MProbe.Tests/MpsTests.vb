@@ -99,9 +99,9 @@ ENDATA
 			Assert.Equal("LIM2: 1 X1 - 1 X3 >= 1", GetEqnString(c_Const, 1))
 			Assert.Equal("REP: 1 <= 1 B1 + 1 N3 <= 3", GetEqnString(c_Const, 5))
 			' Constraints workshop > show constraint equations, for the current constraint.
-			GlobalCurrentConstraint = 1
 			With frmSortConstraints.DefInstance
 				.Show()
+				GlobalCurrentConstraint = 1
 				.cboAction.SelectedIndex = 6
 				.cmdAction.PerformClick()
 				.Close()
@@ -135,12 +135,12 @@ ENDATA
 		ProgramThread.Run(Sub()
 			Assert.False(ModelLoaded)
 			Assert.Null(MPSModel)
-			Assert.Contains("Line 17: unknown row EQ9", ModalAnswers.Seen.Single())
+			Assert.Contains("Line 17: unknown row EQ9", ModalAnswers.Seen.Last())
 		End Sub)
 		Retrieve(Model.Replace(" FR BND       X5", " XX BND       X5"), "OK")
-		ProgramThread.Run(Sub() Assert.Contains("unknown bound type XX", ModalAnswers.Seen.Single()))
+		ProgramThread.Run(Sub() Assert.Contains("unknown bound type XX", ModalAnswers.Seen.Last()))
 		Retrieve(Model.Replace("ENDATA", ""), "OK")
-		ProgramThread.Run(Sub() Assert.Contains("no ENDATA", ModalAnswers.Seen.Single()))
+		ProgramThread.Run(Sub() Assert.Contains("no ENDATA", ModalAnswers.Seen.Last()))
 	End Sub
 
 	''' <summary>

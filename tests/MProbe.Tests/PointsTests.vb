@@ -70,7 +70,7 @@ Public Class PointsTests
 			ModalAnswers.Queue(NewFile("one.pnt", "Candidate = one" & vbLf & "x=0.12  y = 1" & vbLf), "OK")
 			ws.cboPointAction.SelectedIndex = 4
 			ModalAnswers.Queue(NewFile("two.pnt", "Candidate = two" & vbLf & "Description = d" & vbLf & "x= 0.14 y" & vbLf & "=2" & vbLf & "Candidate = three" & vbLf & "x=0.2" & vbLf))
-			ws.cboPointAction.SelectedIndex = 4
+			ws.cmdAction.PerformClick()
 			Assert.Equal(2, GetNumUserDefinedPts())
 			Assert.Equal({"one", "two", "d"}, {WPointsUserDefined(0).name, WPointsUserDefined(1).name, WPointsUserDefined(1).description})
 			Assert.Equal({0.12, 1.0}, WPointsUserDefined(0).Coordinates)
