@@ -32,6 +32,7 @@ solve m using nlp minimizing z;
 	Private Shared Log As String = ""
 	Private Shared Sub Try1(ByVal name As String, ByVal a As Action)
 		Try
+			IO.File.WriteAllText("/tmp/an/out.txt", Log & name & " ...")
 			a()
 			Log &= name & ": ok " & String.Join(" | ", ModalAnswers.Seen) & vbLf
 		Catch ex As Exception
@@ -109,7 +110,7 @@ solve m using nlp minimizing z;
 			Try1("paste", Sub() m.mnuEditPaste_Click(Nothing, EventArgs.Empty))
 			For k As Integer = 1 To 4
 				Dim kk As Integer = k
-				Try1("panel" & k, Sub() m.sbStatus_PanelClick(m.sbStatus, New StatusBarPanelClickEventArgs(m.sbStatus.Panels(kk), MouseButtons.Left, 1, 0, 0)))
+				Try1("panel" & k, Sub() GetType(StatusBar).GetMethod("OnPanelClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m.sbStatus, {New StatusBarPanelClickEventArgs(m.sbStatus.Panels(kk), MouseButtons.Left, 1, 0, 0)}))
 			Next
 			IO.File.WriteAllText("/tmp/an/out.txt", Log)
 		End Sub)

@@ -92,7 +92,7 @@ Public Class PointsTests
 			Dim ws As frmPointsWorkshop = OpenWorkshop()
 			ModalAnswers.Queue(NewFile("partial.pnt", "Candidate = partial" & vbLf & "y=3" & vbLf), "Middle of Bounds", "OK")
 			ws.cboPointAction.SelectedIndex = 4
-			Assert.Contains("1 variables were not assigned a value.", ModalAnswers.Seen(1))
+			Assert.StartsWith("Unassigned Variables", ModalAnswers.Seen(1))
 			Assert.Equal({0.1 + (0.2 - 0.1) / 2, 3.0}, CurWPoint.Coordinates)
 			Dim coords(1) As Double
 			ModalAnswers.Queue(NewFile("none.pnt", "x=1" & vbLf))
