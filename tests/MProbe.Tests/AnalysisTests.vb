@@ -63,7 +63,10 @@ solve m using nlp minimizing z;
 				ModalAnswers.Queue("Maximum Analysis")
 				c.cboAction.SelectedIndex = 4
 			End Sub)
-			Try1("enclosure", Sub() c.cboAction.SelectedIndex = 5)
+			Try1("enclosure", Sub()
+				AddHandler frmFeasible.DefInstance.Shown, Sub(a, b) frmFeasible.DefInstance.BeginInvoke(New MethodInvoker(Sub() frmFeasible.DefInstance.cmdOK.PerformClick()))
+				c.cboAction.SelectedIndex = 5
+			End Sub)
 			Dim s As String = ""
 			For i As Integer = 0 To stats.n_con - 1
 				s &= Con(i).name & " " & Con(i).EmpShape & " " & Con(i).RegShape & " " & Con(i).Effectiveness & " " & Con(i).BoundType & " " & Con(i).Sampling & " " & Con(i).Redundancy & vbLf

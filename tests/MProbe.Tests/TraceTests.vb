@@ -88,15 +88,15 @@ ENDATA
 	End Sub
 
 	''' <summary>
-	''' View hands the closed file to notepad.exe (here one on PATH that copies what it is given and
-	''' exits), waits for it, and reopens the file with tracing on.
+	''' View hands the closed file to notepad.exe (here one on PATH that copies what it is given a
+	''' second later and exits), waits for it, and reopens the file with tracing on.
 	''' </summary>
 	<Fact>
 	Public Sub ViewShowsTheWholeFileAndTracingResumes()
 		Dim viewerDir As String = Path.Combine(Path.GetTempPath(), "traceviewer")
 		Directory.CreateDirectory(viewerDir)
 		Dim viewer As String = Path.Combine(viewerDir, "notepad.exe")
-		File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "cp ""$*"" ""$*.seen""" & vbLf)
+		File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "sleep 1; cp ""$*"" ""$*.seen""" & vbLf)
 		Process.Start("chmod", "+x " & viewer).WaitForExit()
 		Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
 		Environment.SetEnvironmentVariable("PATH", viewerDir & ":" & oldPath)
