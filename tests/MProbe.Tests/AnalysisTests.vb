@@ -64,6 +64,15 @@ solve m using nlp minimizing z;
 				c.cboAction.SelectedIndex = 4
 			End Sub)
 			Try1("enclosure", Sub()
+				Dim t As New Timer With {.Interval = 1000}
+				AddHandler t.Tick, Sub()
+					Dim q As String = ""
+					For Each f As Form In Application.OpenForms
+						q &= f.Name & "/" & f.Text & "/" & f.Visible & "/" & f.Modal & "; "
+					Next
+					IO.File.AppendAllText("/tmp/an/forms.txt", q & vbLf)
+				End Sub
+				t.Start()
 				AddHandler frmFeasible.DefInstance.Shown, Sub(a, b) frmFeasible.DefInstance.BeginInvoke(New MethodInvoker(Sub() frmFeasible.DefInstance.cmdOK.PerformClick()))
 				c.cboAction.SelectedIndex = 5
 			End Sub)
