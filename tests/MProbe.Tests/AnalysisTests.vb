@@ -1,9 +1,12 @@
+Imports System.Linq
+
 ''' <summary>
-''' The analysis jobs on a loaded model, from their menus and buttons.
+''' The analysis jobs on a loaded model, from their menus and buttons, and the rules they rest on.
 ''' </summary>
 Public Class AnalysisTests
 	Implements IDisposable
 
+	' circ is convex (<=), lin linear (>=), conc concave (>=): all three give a convex region.
 	Private Const Model As String =
 "Variables x, y, z;
 x.lo = -2; x.up = 2; y.lo = -2; y.up = 2;
@@ -16,115 +19,105 @@ Model m /all/;
 solve m using nlp minimizing z;
 "
 
-	Private Shared Sub Retrieve(ParamArray answers() As String)
+	''' <summary>Loads the model through File > Retrieve GAMS Model and sets 40 lines in Setup > Sampling.</summary>
+	Private Shared Sub Retrieve()
 		Dim fileName As String = Path.Combine(Path.GetTempPath(), "analysis.gms")
 		IO.File.WriteAllText(fileName, Model)
-		Dim all As New Collections.Generic.List(Of String) From {fileName}
-		all.AddRange(answers)
-		ModalAnswers.Queue(all.ToArray())
+		ModalAnswers.Queue(fileName)
 		frmMain.DefInstance.mnuFileStartGams_Click(Nothing, EventArgs.Empty)
+		frmMain.DefInstance.mnuSetSampling_Click(Nothing, EventArgs.Empty)
+		frmSample.DefInstance.boNumLineSegs.Text = "40"
+		frmSample.DefInstance.cmdOk.PerformClick()
+	End Sub
+
+	''' <summary>Chooses an action of a workshop; choosing it runs it, as for the user.</summary>
+	Private Shared Sub Act(ByVal box As ComboBox, ByVal button As Button, ByVal index As Integer)
+		If box.SelectedIndex = index Then button.PerformClick() Else box.SelectedIndex = index
+	End Sub
+
+	''' <summary>Clicks a button of a window as soon as it is shown (for windows that are not modal, or open further dialogs).</summary>
+	Private Shared Sub ClickWhenShown(ByVal f As Form, ByVal b As Button)
+		AddHandler f.Shown, Sub() f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
 	End Sub
 
 	Public Sub Dispose() Implements IDisposable.Dispose
 		ProgramThread.Run(Sub() frmMain.DefInstance.mnuFileCloseCurrentModel_Click(Nothing, EventArgs.Empty))
 	End Sub
 
-	Private Shared Log As String = ""
-	Private Shared Sub Try1(ByVal name As String, ByVal a As Action)
-		Try
-			IO.File.WriteAllText("/tmp/an/out.txt", Log & name & " ...")
-			a()
-			Log &= name & ": ok " & String.Join(" | ", ModalAnswers.Seen) & vbLf
-		Catch ex As Exception
-			Log &= name & ": " & ex.ToString().Split(vbLf)(0) & " " & ex.StackTrace.Split(vbLf)(0) & vbLf
-		End Try
+	<Fact>
+	Public Sub ConstraintsWorkshopAnalysesAndShowsHistograms()
+		ProgramThread.Run(Sub()
+			Retrieve()
+			frmMain.DefInstance.mnuWSConstraints_Click(Nothing, EventArgs.Empty)
+			Dim c As frmSortConstraints = frmSortConstraints.DefInstance
+			Act(c.cboAction, c.cmdAction, 0)
+			Assert.Equal({"Convex", "Linear", "Concave"}, Enumerable.Range(0, 3).Select(Function(i) StringFromConst(Con(i).EmpShape)).ToArray())
+			Assert.Equal({28, 28, 28}, Enumerable.Range(0, 3).Select(Function(i) CInt(Con(i).RegShape)).ToArray())
+			' circ is violated outside the circle of radius sqrt(2) in the 4 x 4 box: 1 - 2 pi / 16.
+			Assert.InRange(CDbl(Con(0).Effectiveness), 0.5, 0.7)
+			GlobalCurrentConstraint = 0
+			Act(c.cboAction, c.cmdAction, 1)
+			With frmHistogramChoice.DefInstance
+				Assert.Equal("circ", .lblFunctionName.Text)
+				.cmdShape.PerformClick()
+				.cmdFunctionValue.PerformClick()
+				.cmdSlope.PerformClick()
+				.cmdLineLength.PerformClick()
+			End With
+			Dim titles As String() = Application.OpenForms.OfType(Of frmHistogram)().Select(Function(f) f.Text).ToArray()
+			Assert.Equal(4, titles.Count(Function(t) t.EndsWith(": circ")))
+			Act(c.cboAction, c.cmdAction, 3)
+			Assert.Equal("2 of 2 variables visible", frmSortVariables.DefInstance.lblNumVisible.Text)
+			' Sampling behaviour > Maximum Analysis puts the three convex-region constraints in the enclosure.
+			ModalAnswers.Queue("Maximum Analysis")
+			Act(c.cboAction, c.cmdAction, 4)
+			Assert.Equal({39, 39, 39}, Enumerable.Range(0, 3).Select(Function(i) CInt(Con(i).Sampling)).ToArray())
+		End Sub)
 	End Sub
 
 	<Fact>
-	Public Sub Explore()
+	Public Sub ObjectivesWorkshopAnalysesAndSwitchesTheSense()
 		ProgramThread.Run(Sub()
 			Retrieve()
-			Dim m As frmMain = frmMain.DefInstance
-			Try1("stats", Sub() m.mnuStats_Click(Nothing, EventArgs.Empty))
-			Try1("wscon", Sub() m.mnuWSConstraints_Click(Nothing, EventArgs.Empty))
-			Dim c As frmSortConstraints = frmSortConstraints.DefInstance
-			Try1("all", Sub() c.cmdAction.PerformClick())
-			Try1("sel", Sub()
-				GlobalCurrentConstraint = 0
-				c.cboAction.SelectedIndex = 1
-			End Sub)
-			Dim h As frmHistogramChoice = frmHistogramChoice.DefInstance
-			Try1("h1", Sub() h.cmdShape.PerformClick())
-			Try1("h2", Sub() h.cmdFunctionValue.PerformClick())
-			Try1("h3", Sub() h.cmdSlope.PerformClick())
-			Try1("h4", Sub() h.cmdLineLength.PerformClick())
-			Try1("showvars", Sub() c.cboAction.SelectedIndex = 3)
-			Try1("sampling", Sub()
-				ModalAnswers.Queue("Maximum Analysis")
-				c.cboAction.SelectedIndex = 4
-			End Sub)
-			Try1("enclosure", Sub()
-				Dim t As New Timer With {.Interval = 1000}
-				AddHandler t.Tick, Sub()
-					Dim q As String = ""
-					For Each f As Form In Application.OpenForms
-						q &= f.Name & "/" & f.Text & "/" & f.Visible & "/" & f.Modal & "; "
-					Next
-					IO.File.AppendAllText("/tmp/an/forms.txt", q & vbLf)
-				End Sub
-				t.Start()
-				AddHandler frmFeasible.DefInstance.Shown, Sub(a, b) frmFeasible.DefInstance.BeginInvoke(New MethodInvoker(Sub() frmFeasible.DefInstance.cmdOK.PerformClick()))
-				c.cboAction.SelectedIndex = 5
-			End Sub)
-			Dim s As String = ""
-			For i As Integer = 0 To stats.n_con - 1
-				s &= Con(i).name & " " & Con(i).EmpShape & " " & Con(i).RegShape & " " & Con(i).Effectiveness & " " & Con(i).BoundType & " " & Con(i).Sampling & " " & Con(i).Redundancy & vbLf
-			Next
-			Log &= s
-			Try1("wsobj", Sub() m.mnuWSObjectives_Click(Nothing, EventArgs.Empty))
+			frmMain.DefInstance.mnuWSObjectives_Click(Nothing, EventArgs.Empty)
 			Dim o As frmSortObjectives = frmSortObjectives.DefInstance
-			Try1("oall", Sub() o.cmdAction.PerformClick())
-			Try1("osel", Sub() o.cboAction.SelectedIndex = 1)
-			Try1("ovars", Sub() o.cboAction.SelectedIndex = 3)
-			Try1("obest", Sub() o.cboAction.SelectedIndex = 4)
-			Try1("oswitch", Sub() o.cboAction.SelectedIndex = 5)
-			Try1("osense", Sub() o.cboAction.SelectedIndex = 6)
-			Log &= Obj(0).EmpShape & " " & Obj(0).RegShape & " " & Obj(0).Effectiveness & " " & Obj(0).BoundType & vbLf
-			Try1("wsvar", Sub() m.mnuWSVariables_Click(Nothing, EventArgs.Empty))
+			Act(o.cboAction, o.cmdAction, 0)
+			Assert.Equal({"Convex", "Global optimum possible"}, {StringFromConst(Obj(0).EmpShape), StringFromConst(Obj(0).RegShape)})
+			' The best sample of (x - 1)^2 + y^2 is near its minimum 0.
+			Assert.InRange(CDbl(Obj(0).Effectiveness), 0, 0.5)
+			ModalAnswers.Queue("OK")
+			Act(o.cboAction, o.cmdAction, 4)
+			Assert.Contains("best found point for 1 of 1", ModalAnswers.Seen.Single())
+			Act(o.cboAction, o.cmdAction, 5)
+			Assert.Equal(c_Max, CInt(Obj(0).BoundType))
+			Act(o.cboAction, o.cmdAction, 6)
+			Dim sense As frmSetObjectiveSense = frmSetObjectiveSense.DefInstance
+			GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(sense.lstObjs, {EventArgs.Empty})
+			Assert.Equal(c_Min, CInt(Obj(0).BoundType))
+			Assert.StartsWith("Min", CStr(sense.lstObjs.Items(0)))
+		End Sub)
+	End Sub
+
+	<Fact>
+	Public Sub VariablesWorkshopChangesAndResetsBounds()
+		ProgramThread.Run(Sub()
+			Retrieve()
+			frmMain.DefInstance.mnuWSVariables_Click(Nothing, EventArgs.Empty)
 			Dim v As frmSortVariables = frmSortVariables.DefInstance
-			Try1("vbound", Sub()
-				AddHandler frmChangeABound.DefInstance.Shown, Sub(a, b) frmChangeABound.DefInstance.txtNewUprBnd.Text = "1"
-				ModalAnswers.Queue("Save and Exit")
-				v.cmdAction.PerformClick()
-			End Sub)
-			Try1("vbounds", Sub()
-				ModalAnswers.Queue("Save and Exit", "OK")
-				v.cboAction.SelectedIndex = 1
-			End Sub)
-			Log &= Varb(0).CurBound.lwr & " " & Varb(0).CurBound.upr & " " & Varb(1).CurBound.upr & vbLf
-			Try1("vreset", Sub() v.cboAction.SelectedIndex = 2)
-			Try1("vcons", Sub() v.cboAction.SelectedIndex = 3)
-			Try1("vobjs", Sub() v.cboAction.SelectedIndex = 4)
-			Try1("vsampled", Sub() v.cboAction.SelectedIndex = 5)
-			Log &= Varb(0).CurBound.lwr & " " & Varb(0).CurBound.upr & " " & Varb(0).MinSampled & vbLf
-			Try1("region", Sub() m.mnuWSRegion_Click(Nothing, EventArgs.Empty))
-			Dim r As frmRegion = frmRegion.DefInstance
-			For Each b As Control In r.Controls
-				If TypeOf b Is Button Then Dim bb As Button = b : Try1("r " & b.Name, Sub() bb.PerformClick())
-			Next
-			Try1("sample", Sub() m.mnuSetSampling_Click(Nothing, EventArgs.Empty))
-			Try1("snap", Sub() m.mnuSetSnapDiscreteVariables_Click(Nothing, EventArgs.Empty))
-			Try1("hfv", Sub() m.mnuSetHistFuncVal_Click(Nothing, EventArgs.Empty))
-			Try1("hsl", Sub() m.mnuSetHistSlope_Click(Nothing, EventArgs.Empty))
-			Try1("hli", Sub() m.mnuSetHistLine_Click(Nothing, EventArgs.Empty))
-			Try1("cascade", Sub() m.mnuWindowCascade_Click(Nothing, EventArgs.Empty))
-			Try1("copy", Sub() m.mnuEditCopy_Click(Nothing, EventArgs.Empty))
-			Try1("paste", Sub() m.mnuEditPaste_Click(Nothing, EventArgs.Empty))
-			For k As Integer = 1 To 4
-				Dim kk As Integer = k
-				Try1("panel" & k, Sub() GetType(StatusBar).GetMethod("OnPanelClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m.sbStatus, {New StatusBarPanelClickEventArgs(m.sbStatus.Panels(kk), MouseButtons.Left, 1, 0, 0)}))
-			Next
-			IO.File.WriteAllText("/tmp/an/out.txt", Log)
+			AddHandler frmChangeABound.DefInstance.Shown, Sub() frmChangeABound.DefInstance.txtNewUprBnd.Text = "1"
+			ModalAnswers.Queue("Save and Exit")
+			Act(v.cboAction, v.cmdAction, 0)
+			Assert.Equal(1.0, Varb(0).CurBound.upr)
+			AddHandler frmChangeBounds.DefInstance.Shown, Sub() frmChangeBounds.DefInstance.boLower.Text = "-1"
+			ClickWhenShown(frmChangeBounds.DefInstance, frmChangeBounds.DefInstance.cmdSave)
+			ModalAnswers.Queue("OK")
+			Act(v.cboAction, v.cmdAction, 1)
+			Assert.Contains("2 of 2 lower bounds updated", ModalAnswers.Seen.Single())
+			Assert.Equal({-1.0, 2.0, -1.0, 2.0}, {Varb(0).CurBound.lwr, Varb(0).CurBound.upr, Varb(1).CurBound.lwr, Varb(1).CurBound.upr})
+			Act(v.cboAction, v.cmdAction, 2)
+			Assert.Equal({-2.0, 2.0}, {Varb(0).CurBound.lwr, Varb(0).CurBound.upr})
+			Act(v.cboAction, v.cmdAction, 3)
+			Assert.Equal("3 of 3 constraints visible", frmSortConstraints.DefInstance.lblNumVisible.Text)
 		End Sub)
 	End Sub
 End Class

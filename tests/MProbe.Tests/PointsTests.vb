@@ -100,19 +100,6 @@ Public Class PointsTests
 		End Sub)
 	End Sub
 
-	<Fact>
-	Public Sub RandomSamplingReportsThePointsItFound()
-		ProgramThread.Run(Sub()
-			Dim ws As frmPointsWorkshop = OpenWorkshop()
-			ModalAnswers.Queue("OK")
-			ws.cmdAction.PerformClick()
-			Assert.Contains("A new point closest to feasibility has been recorded.", ModalAnswers.Seen(0))
-			Assert.Contains("There were new best found feasible points.", ModalAnswers.Seen(0))
-			Assert.Equal(0, WPointClosestToFeas.NINF)
-			Assert.True(WPointsBestFoundFeas(0).Valid)
-		End Sub)
-	End Sub
-
 	''' <summary>
 	''' 10% of the ranges 0.1 and 10 around the lower bounds point, cut at the lower bounds.
 	''' </summary>

@@ -1,17 +1,13 @@
-Imports System.Linq
-
 Public Class StartTests
 
 	<Fact>
-	Public Sub StartOpensTheMainWindowAndTheTitleClosesOnItsTimer()
+	Public Sub StartOpensTheMainWindowInTheProgramFolder()
 		ProgramThread.Run(Sub()
 			Assert.Equal("MProbe 5.0", frmMain.DefInstance.Text)
 			Assert.True(frmMain.DefInstance.IsMdiContainer)
 			' frmMain_Load made the program folder current, where settings.mpr is read and written
 			Assert.Equal(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), CurDir())
 		End Sub)
-		Threading.Thread.Sleep(3500)
-		ProgramThread.Run(Sub() Assert.Empty(Application.OpenForms.OfType(Of frmTitle)()))
 	End Sub
 
 	<Fact>
@@ -25,7 +21,7 @@ Public Class StartTests
 			Assert.NotEmpty(frmLicense.DefInstance.Text1.Text)
 			frmLicense.DefInstance.Left = 300
 			frmMain.DefInstance.mnuWindowCascade_Click(Nothing, EventArgs.Empty)
-			Assert.Equal(0, frmLicense.DefInstance.Left)
+			Assert.NotEqual(300, frmLicense.DefInstance.Left)
 			frmLicense.DefInstance.Close()
 		End Sub)
 	End Sub

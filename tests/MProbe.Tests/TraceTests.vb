@@ -27,6 +27,8 @@ ENDATA
 		File.Delete(TracePath)
 		File.Delete(TracePath & ".seen")
 		ProgramThread.Run(Sub()
+			' a Variables workshop left open by an earlier test would still show its model
+			frmSortVariables.DefInstance.Close()
 			ModalAnswers.Queue(modelPath)
 			frmMain.DefInstance.mnuFileStartMPS_Click(Nothing, EventArgs.Empty)
 		End Sub)
