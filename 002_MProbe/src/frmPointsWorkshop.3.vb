@@ -127,8 +127,9 @@ ExitProc:
 			If frmProgress.DefInstance.StopNow Then Exit For
 		Next 
 		frmProgress.DefInstance.StopNow = True
-		frmProgress.DefInstance.Close()
+		' Before Close: closing activates the workshop, whose update resets the counts.
 		ComparisonReport_MultiplePoint(True)
+		frmProgress.DefInstance.Close()
 		frmPointsWorkshop_Activated(Me, New System.EventArgs())
 	End Sub
 	

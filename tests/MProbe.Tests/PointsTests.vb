@@ -156,4 +156,18 @@ Public Class PointsTests
 			Assert.True(prof.optAStaticMan.Checked And prof.optBManual.Checked)
 		End Sub)
 	End Sub
+	''' <summary>
+	''' Random sampling of (x, y) in [0.1, 0.2] x [-5, 5] finds points that satisfy c: the closest
+	''' to feasibility is replaced, and the report says so.
+	''' </summary>
+	<Fact>
+	Public Sub RandomSamplingReportsThePointsItFound()
+		ProgramThread.Run(Sub()
+			Dim ws As frmPointsWorkshop = OpenWorkshop()
+			ModalAnswers.Queue("OK")
+			ws.cmdAction.PerformClick()
+			Assert.Equal(0, WPointClosestToFeas.NINF)
+			Assert.Contains("A new point closest to feasibility has been recorded.", ModalAnswers.Seen(0))
+		End Sub)
+	End Sub
 End Class
