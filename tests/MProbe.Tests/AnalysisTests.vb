@@ -105,6 +105,7 @@ solve m using nlp minimizing z;
 			frmMain.DefInstance.mnuWSVariables_Click(Nothing, EventArgs.Empty)
 			Dim v As frmSortVariables = frmSortVariables.DefInstance
 			AddHandler frmChangeABound.DefInstance.Shown, Sub() frmChangeABound.DefInstance.txtNewUprBnd.Text = "1"
+			GlobalCurrentVariable = 0
 			ModalAnswers.Queue("Save and Exit")
 			Act(v.cboAction, v.cmdAction, 0)
 			Assert.Equal(1.0, Varb(0).CurBound.upr)
