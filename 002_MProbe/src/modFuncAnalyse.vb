@@ -1254,8 +1254,9 @@ retry_1:
         Dim regions, i, arrayctr, EQCtr, NEQCtr As Integer
         'Get the list of functions to analyze, and set the effectiveness pointer
         regions = 0
-        EQCtr = 0
-        NEQCtr = 0
+        ' Effectiveness index 0 means "not tallied", so the tallies are numbered from 1.
+        EQCtr = 1
+        NEQCtr = 1
 
         AnalyzeFunc = Nothing
         EffectivenessIndex = Nothing

@@ -19,10 +19,10 @@ Model m /all/;
 solve m using nlp minimizing z;
 "
 
-	''' <summary>Loads the model through File > Retrieve GAMS Model and sets 40 lines in Setup > Sampling.</summary>
-	Private Shared Sub Retrieve()
+	''' <summary>Loads the model (or the one given) through File > Retrieve GAMS Model and sets 40 lines in Setup > Sampling.</summary>
+	Friend Shared Sub Retrieve(Optional ByVal text As String = Model)
 		Dim fileName As String = Path.Combine(Path.GetTempPath(), "analysis.gms")
-		IO.File.WriteAllText(fileName, Model)
+		IO.File.WriteAllText(fileName, text)
 		ModalAnswers.Queue(fileName)
 		frmMain.DefInstance.mnuFileStartGams_Click(Nothing, EventArgs.Empty)
 		frmMain.DefInstance.mnuSetSampling_Click(Nothing, EventArgs.Empty)
@@ -31,12 +31,12 @@ solve m using nlp minimizing z;
 	End Sub
 
 	''' <summary>Chooses an action of a workshop; choosing it runs it, as for the user.</summary>
-	Private Shared Sub Act(ByVal box As ComboBox, ByVal button As Button, ByVal index As Integer)
+	Friend Shared Sub Act(ByVal box As ComboBox, ByVal button As Button, ByVal index As Integer)
 		If box.SelectedIndex = index Then button.PerformClick() Else box.SelectedIndex = index
 	End Sub
 
 	''' <summary>Clicks a button of a window as soon as it is shown (for windows that are not modal, or open further dialogs).</summary>
-	Private Shared Sub ClickWhenShown(ByVal f As Form, ByVal b As Button)
+	Friend Shared Sub ClickWhenShown(ByVal f As Form, ByVal b As Button)
 		AddHandler f.Shown, Sub() f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
 	End Sub
 
