@@ -27,9 +27,7 @@ solve m using nlp minimizing z;
 	''' <summary>
 	''' Loads the model, analyses its constraints, puts the convex ones in the sampling enclosure
 	''' (Maximum Analysis), ignores lin, and analyses the enclosure, answering frmFeasible's OK (the
-	''' form is only hidden, so a later run shows it without a Shown event). Mono's DoEvents waits
-	''' for the next timer tick or X event once X events are pending: the timer's 5 ms ticks keep the
-	''' analysis's thousand DoEvents calls from taking minutes.
+	''' form is only hidden, so a later run shows it without a Shown event).
 	''' </summary>
 	Private Shared Sub AnalyzeEnclosure()
 		AnalysisTests.Retrieve(Model)
@@ -46,7 +44,7 @@ solve m using nlp minimizing z;
 		c.cmdAction.PerformClick()
 		RemoveHandler s.Shown, ignore
 		Dim f As frmFeasible = frmFeasible.DefInstance
-		Using t As New Timer With {.Interval = 5, .Enabled = True}
+		Using t As New Timer With {.Interval = 50, .Enabled = True}
 			AddHandler t.Tick, Sub() If f.Visible AndAlso f.CalledFrom <> "" Then f.cmdOK.PerformClick()
 			AnalysisTests.Act(c.cboAction, c.cmdAction, 5)
 		End Using
