@@ -119,6 +119,28 @@ solve m using nlp minimizing z;
 			Assert.Equal({-2.0, 2.0}, {Varb(0).CurBound.lwr, Varb(0).CurBound.upr})
 			Act(v.cboAction, v.cmdAction, 3)
 			Assert.Equal("3 of 3 constraints visible", frmSortConstraints.DefInstance.lblNumVisible.Text)
+			Act(v.cboAction, v.cmdAction, 4)
+			Assert.Equal("1 of 1 objectives visible", frmSortObjectives.DefInstance.lblNumVisible.Text)
+		End Sub)
+	End Sub
+	''' <summary>
+	''' Sort asks for a column until a header click selects one; descending then lists y before x.
+	''' </summary>
+	<Fact>
+	Public Sub VariablesWorkshopSortsByTheClickedColumn()
+		ProgramThread.Run(Sub()
+			Retrieve()
+			frmMain.DefInstance.mnuWSVariables_Click(Nothing, EventArgs.Empty)
+			Dim v As frmSortVariables = frmSortVariables.DefInstance
+			ModalAnswers.Queue("OK")
+			v.cmdSort.PerformClick()
+			Assert.Contains("No column is selected", ModalAnswers.Seen.Single())
+			Dim cell As Drawing.Rectangle = v.fgrdVariables.GetCellBounds(0, 0)
+			Dim click As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y - 2, 0)
+			GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.fgrdVariables, {click})
+			v.cboSortOrder.SelectedIndex = 1
+			Dim view As Data.DataView = CType(v.fgrdVariables.DataSource, Data.DataTable).DefaultView
+			Assert.Equal({"y", "x"}, {view(0)(0), view(1)(0)})
 		End Sub)
 	End Sub
 End Class
