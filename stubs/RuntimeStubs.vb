@@ -1,9 +1,18 @@
-' Stand-in for the run-time library's ChDrive, which can't be had here: on a system without drive
-' letters it throws ArgumentException. Being in the program's own namespace, it binds before
-' Microsoft.VisualBasic.FileSystem.ChDrive.
+' Stand-ins for run-time pieces that misbehave here: the run-time library's ChDrive, which throws
+' ArgumentException on a system without drive letters (being in the program's own namespace, it
+' binds before Microsoft.VisualBasic.FileSystem.ChDrive), and a tick for Mono's DoEvents.
 Module RuntimeStubs
 	''' <summary>There are no drives to change; the ChDir beside each call makes the folder current.</summary>
 	Public Sub ChDrive(ByVal drive As String)
+	End Sub
+
+	''' <summary>
+	''' Mono's DoEvents, once X events are pending, waits for the next X event or timer tick, so each
+	''' step of the sampling and analysis loops, which call DoEvents, took seconds. A 10 ms tick on
+	''' the program's thread bounds that wait. frmMain_Load calls it once.
+	''' </summary>
+	Public Sub KeepDoEventsRunning()
+		Dim tick As New Timer With {.Interval = 10, .Enabled = True}
 	End Sub
 End Module
 

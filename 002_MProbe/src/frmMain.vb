@@ -95,6 +95,7 @@ Friend Class frmMain
         AddHandler myTimer.Tick, AddressOf TimerEventProcessor
         myTimer.Interval = 3000 'milliseconds
         myTimer.Start()
+        KeepDoEventsRunning()
 
 
     End Sub

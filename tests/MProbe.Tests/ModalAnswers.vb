@@ -15,9 +15,6 @@ Public Module ProgramThread
 			Dim shown As New Threading.ManualResetEvent(False)
 			Dim ui As New Threading.Thread(Sub()
 				MainWindow = frmMain.DefInstance
-				' Mono's DoEvents waits for the next X event or timer tick once X events are pending:
-				' a 5 ms tick keeps the analyses' DoEvents loops from taking minutes.
-				Dim tick As New Timer With {.Interval = 5, .Enabled = True}
 				AddHandler MainWindow.Shown, Sub() shown.Set()
 				Application.Run(MainWindow)
 			End Sub)
