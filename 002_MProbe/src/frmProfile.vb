@@ -484,7 +484,7 @@ Partial Friend Class frmProfile
         End If
         lblNumErrors.Text = CStr(NumMathErrors)
         Erase Dvec
-        ReDim Preserve ErrorList(NumMathErrors)
+        ReDim Preserve ErrorList(NumMathErrors - 1)
 
         If NumMathErrors > 0 Then frmProfileError.DefInstance.Show()
 

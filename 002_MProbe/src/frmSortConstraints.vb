@@ -392,7 +392,7 @@ Friend Class frmSortConstraints
                     Exit Sub
                 End If
                 frmProfile.DefInstance.Show()
-                frmProfile.DefInstance.BringToFront()
+                frmProfile.DefInstance.Activate()
             Case 3 ' show variables in selected constraint
                 If GlobalCurrentConstraint < 0 Then
                     MsgBox("Please select a constraint and try this option again")

@@ -403,7 +403,7 @@ Partial Friend Class frmSortObjectives
       Else
         frmProfile.DefInstance.Show()
         CenterForm()
-        frmProfile.DefInstance.BringToFront()
+        frmProfile.DefInstance.Activate()
       End If
 
     ElseIf cboAction.SelectedIndex = 3 Then

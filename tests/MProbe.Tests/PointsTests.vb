@@ -27,7 +27,7 @@ Public Class PointsTests
 		Return frmPointsWorkshop.DefInstance
 	End Function
 
-	Private Shared Function NewFile(ByVal name As String, Optional ByVal text As String = Nothing) As String
+	Friend Shared Function NewFile(ByVal name As String, Optional ByVal text As String = Nothing) As String
 		Dim fileName As String = Path.Combine(Path.GetTempPath(), name)
 		If text Is Nothing Then File.Delete(fileName) Else File.WriteAllText(fileName, text)
 		Return fileName
