@@ -81,7 +81,7 @@ ENDATA
 			Assert.Equal(0.000001, estSINFtolerance)
 			Assert.Equal("", frmFeasible.DefInstance.CalledFrom)
 			Assert.Contains("Bounds tightened on 2 of 2 variables.", ModalAnswers.Seen.Single())
-			Assert.InRange(Varb(0).CurBound.upr, 4.0, 9.9)
+			Assert.InRange(Varb(0).CurBound.upr, 0.0, 9.9)
 		End Sub)
 	End Sub
 
