@@ -254,7 +254,7 @@ Friend Class frmHistSetup
         Me.Close()
     End Sub
     Private Sub cmdReset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReset.Click
-        Dim TempArray(TempCellsUsed - 1) As Double
+        Dim TempArray(c_MaxCells - 1) As Double
         Dim i As Integer
         Select Case Me.Tag
             Case CStr(2)
