@@ -22,6 +22,10 @@ Public Module ProgramThread
 			ui.SetApartmentState(Threading.ApartmentState.STA)
 			ui.Start()
 			shown.WaitOne()
+			' The title splash closes 3 s after the start: a dialog open at that moment may not take its answer.
+			Do While CBool(MainWindow.Invoke(New Func(Of Boolean)(Function() Application.OpenForms.OfType(Of frmTitle)().Any())))
+				Threading.Thread.Sleep(100)
+			Loop
 		End If
 		Dim failure As Exception = Nothing
 		MainWindow.Invoke(New MethodInvoker(Sub()
