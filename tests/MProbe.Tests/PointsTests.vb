@@ -170,4 +170,22 @@ Public Class PointsTests
 			Assert.Contains("A new point closest to feasibility has been recorded.", ModalAnswers.Seen(0))
 		End Sub)
 	End Sub
+	''' <summary>
+	''' Get a near-feasible point: frmFeasible's OK starts the consensus search from random points,
+	''' whose point satisfies c and becomes the closest to feasibility.
+	''' </summary>
+	<Fact>
+	Public Sub NearFeasiblePointActionFindsAPointThatSatisfiesC()
+		ProgramThread.Run(Sub()
+			Dim ws As frmPointsWorkshop = OpenWorkshop()
+			Dim f As frmFeasible = frmFeasible.DefInstance
+			ModalAnswers.Queue("OK", "OK")
+			Using t As New Timer With {.Interval = 50, .Enabled = True}
+				AddHandler t.Tick, Sub() If f.Visible AndAlso f.CalledFrom <> "" Then f.cmdOK.PerformClick()
+				ws.cboPointAction.SelectedIndex = 8
+			End Using
+			Assert.Equal("MProbe Near-feasible point found.", ModalAnswers.Seen(0).Trim())
+			Assert.Equal(0, WPointClosestToFeas.NINF)
+		End Sub)
+	End Sub
 End Class
