@@ -79,6 +79,11 @@ solve m using nlp minimizing z;
 			frmMain.DefInstance.mnuWSObjectives_Click(Nothing, EventArgs.Empty)
 			GlobalCurrentObjective = 0
 			AnalysisTests.Act(frmSortObjectives.DefInstance.cboAction, frmSortObjectives.DefInstance.cmdAction, 2)
+			' Mono raises Activated once the focus event comes back from the X server.
+			Dim until As Date = Now.AddSeconds(5)
+			Do While prof.Text.EndsWith("par") AndAlso Now < until
+				Application.DoEvents()
+			Loop
 			Assert.Equal("Function Profile for Objective: obj", prof.Text)
 			prof.cmdPlotReplot.PerformClick()
 			Dim values() As Double = Plotted(prof)
