@@ -40,6 +40,15 @@ solve m using nlp minimizing z;
 		AddHandler f.Shown, Sub() f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
 	End Sub
 
+	''' <summary>Runs body, clicking OK of frmFeasible (not modal, only hidden after use) whenever it waits for its answer.</summary>
+	Friend Shared Sub AnswerFeasible(ByVal body As Action)
+		Dim f As frmFeasible = frmFeasible.DefInstance
+		Using t As New Timer With {.Interval = 50, .Enabled = True}
+			AddHandler t.Tick, Sub() If f.Visible AndAlso f.CalledFrom <> "" Then f.cmdOK.PerformClick()
+			body()
+		End Using
+	End Sub
+
 	Public Sub Dispose() Implements IDisposable.Dispose
 		ProgramThread.Run(Sub() frmMain.DefInstance.mnuFileCloseCurrentModel_Click(Nothing, EventArgs.Empty))
 	End Sub

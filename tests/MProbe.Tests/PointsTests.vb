@@ -178,12 +178,8 @@ Public Class PointsTests
 	Public Sub NearFeasiblePointActionFindsAPointThatSatisfiesC()
 		ProgramThread.Run(Sub()
 			Dim ws As frmPointsWorkshop = OpenWorkshop()
-			Dim f As frmFeasible = frmFeasible.DefInstance
 			ModalAnswers.Queue("OK", "OK")
-			Using t As New Timer With {.Interval = 50, .Enabled = True}
-				AddHandler t.Tick, Sub() If f.Visible AndAlso f.CalledFrom <> "" Then f.cmdOK.PerformClick()
-				ws.cboPointAction.SelectedIndex = 8
-			End Using
+			AnalysisTests.AnswerFeasible(Sub() ws.cboPointAction.SelectedIndex = 8)
 			Assert.Equal("MProbe Near-feasible point found.", ModalAnswers.Seen(0).Trim())
 			Assert.Equal(0, WPointClosestToFeas.NINF)
 		End Sub)

@@ -43,11 +43,7 @@ solve m using nlp minimizing z;
 		ModalAnswers.Queue("Save and Exit")
 		c.cmdAction.PerformClick()
 		RemoveHandler s.Shown, ignore
-		Dim f As frmFeasible = frmFeasible.DefInstance
-		Using t As New Timer With {.Interval = 50, .Enabled = True}
-			AddHandler t.Tick, Sub() If f.Visible AndAlso f.CalledFrom <> "" Then f.cmdOK.PerformClick()
-			AnalysisTests.Act(c.cboAction, c.cmdAction, 5)
-		End Using
+		AnalysisTests.AnswerFeasible(Sub() AnalysisTests.Act(c.cboAction, c.cmdAction, 5))
 	End Sub
 
 	Public Sub Dispose() Implements IDisposable.Dispose
