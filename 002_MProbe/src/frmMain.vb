@@ -190,7 +190,7 @@ Friend Class frmMain
                 'UPGRADE_WARNING: Couldn't resolve default property of object ActiveMdiChild.ActiveControl. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 If TypeOf ActiveMdiChild.ActiveControl Is System.Windows.Forms.TextBox Then
                     'UPGRADE_WARNING: Couldn't resolve default property of object Clipboard.GetDataObject().GetDataPresent. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                    If Clipboard.GetDataObject().GetDataPresent(System.Windows.Forms.DataFormats.Text) Then
+                    If Clipboard.GetDataObject()?.GetDataPresent(System.Windows.Forms.DataFormats.Text) Then
                         mnuEditPaste.Enabled = True
                     End If
                 End If

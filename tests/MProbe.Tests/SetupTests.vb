@@ -133,16 +133,22 @@ Public Class SetupTests
 		End Sub)
 	End Sub
 
-	''' <summary>Edit > Copy / Paste between two text boxes of Setup > Sampling, and Copy of the Variables workshop's grid.</summary>
+	''' <summary>Edit opened with an empty clipboard, Edit > Copy / Paste between two text boxes of Setup > Sampling, and Copy of the Variables workshop's grid.</summary>
 	<Fact>
 	Public Sub CopyAndPasteUseTheActiveControl()
 		ProgramThread.Run(Sub()
 			Retrieve()
 			frmMain.DefInstance.mnuSetSampling_Click(Nothing, EventArgs.Empty)
+			Clipboard.Clear()
 			With frmSample.DefInstance
 				.ActiveControl = .boNumLineSegs
+				frmMain.DefInstance.mnuEdit_Popup(Nothing, EventArgs.Empty)
+				Assert.True(frmMain.DefInstance.mnuEditCopy.Enabled)
+				Assert.False(frmMain.DefInstance.mnuEditPaste.Enabled)
 				.boNumLineSegs.SelectAll()
 				frmMain.DefInstance.mnuEditCopy_Click(Nothing, EventArgs.Empty)
+				frmMain.DefInstance.mnuEdit_Popup(Nothing, EventArgs.Empty)
+				Assert.True(frmMain.DefInstance.mnuEditPaste.Enabled)
 				.ActiveControl = .boNumPtsPerLine
 				frmMain.DefInstance.mnuEditPaste_Click(Nothing, EventArgs.Empty)
 				Assert.Equal("40", .boNumPtsPerLine.Text)
