@@ -134,6 +134,8 @@ LaunchFailed:
 		If ModelPath = "" Then Return -1
 		DataPath = getFilePath(1)
 		CreateGenmodel()
+		' A stub left by an earlier model would be read if AMPL rejects this one.
+		If Dir(stubPath & ".nl") <> "" Then Kill(stubPath & ".nl")
 		On Error GoTo LaunchFailed
 		idProg = Shell(Chr(34) & AMPLPath & Chr(34) & " " & Chr(34) & ModelPath & Chr(34) & " " & IIf(DataPath = "", "", Chr(34) & DataPath & Chr(34) & " ") & Chr(34) & MyPath & "\genmodel" & Chr(34), AppWinStyle.Hide)
 		Do While IsRunning(idProg)

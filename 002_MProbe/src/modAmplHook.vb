@@ -21,10 +21,11 @@ Module modAmplHook
 
 	''' <summary>
 	''' File > Start AMPL (retrieve False: AMPL is launched first) and File > Retrieve AMPL Model
-	''' (True): the reader asks for the model and data files and has AMPL translate them. A failed
-	''' step leaves no model loaded and says so.
+	''' (True): the loaded model is closed first; the reader then asks for the model and data files
+	''' and has AMPL translate them. A failed step leaves no model loaded and says so.
 	''' </summary>
 	Public Sub GetStarted(ByVal retrieve As Boolean)
+		frmMain.DefInstance.mnuFileCloseCurrentModel_Click(Nothing, EventArgs.Empty)
 		amplReader = New AMPLReaderClassLib.AmplReader
 		amplReader.Init()
 		If Not retrieve Then

@@ -14,11 +14,12 @@ Module modGamsHook
 	Private Const realNegativeInfinityGams As Double = -GAMSFileReaderNET.GAMSModel.Infinity
 	
 	''' <summary>
-	''' File > Retrieve GAMS Model: reads the chosen file. A file that cannot be read leaves no
+	''' File > Retrieve GAMS Model: closes the loaded model, then reads the chosen file. A file that cannot be read leaves no
 	''' model loaded and says why.
 	''' </summary>
 	Public Sub GetStarted()
 		Dim fileName As String
+		frmMain.DefInstance.mnuFileCloseCurrentModel_Click(Nothing, EventArgs.Empty)
 		fileName = getFilePath(0, "Retrieve GAMS Model", "GAMS models (*.gms)|*.gms|All files (*.*)|*.*")
 		If fileName = "" Then Exit Sub
 		gamsReader = New GAMSFileReaderNET.GAMSModel

@@ -10,12 +10,13 @@ Module modMPSHook
 	End Sub
 
 	''' <summary>
-	''' File > Retrieve MPS Model: reads the chosen file and fills stats, Varb, Con and Obj. Every
+	''' File > Retrieve MPS Model: closes the loaded model, then reads the chosen file and fills stats, Varb, Con and Obj. Every
 	''' row is linear and every objective is minimized, as MPS states no sense. A malformed file
 	''' leaves no model and says why.
 	''' </summary>
 	Sub GetStarted()
 		Dim i As Integer
+		frmMain.DefInstance.mnuFileCloseCurrentModel_Click(Nothing, EventArgs.Empty)
 		Dim path As String = getFilePath(0, "Retrieve MPS Model", "MPS files (*.mps)|*.mps|All files (*.*)|*.*")
 		If path = "" Then Exit Sub
 

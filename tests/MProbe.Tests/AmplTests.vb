@@ -108,12 +108,16 @@ Public Class AmplTests
 		End Sub)
 	End Sub
 
+	''' <summary>A model that AMPL rejects, retrieved while another is loaded, is never answered with that one.</summary>
 	<Fact>
 	Public Sub ASyntaxErrorLeavesNoModelAndSaysSo()
 		ProgramThread.Run(Sub()
+			Retrieve(ModelFile, DataFile)
+			Assert.True(ModelLoaded)
 			IO.File.WriteAllText(ModelFile, "var x;" & vbLf & "minimize cost: x +* 2;" & vbLf)
 			Retrieve(ModelFile, DataFile, "OK")
 			Assert.False(ModelLoaded)
+			Assert.Equal("No model loaded.", frmMain.DefInstance.sbStatus.Panels(0).Text)
 			Assert.Contains("No AMPL model was loaded", ModalAnswers.Seen(2))
 			Assert.Equal(0, stats.n_var)
 			Assert.Empty(IO.Directory.GetFiles(Folder, "AMPLMOD.*"))

@@ -95,7 +95,8 @@ Public Class GamsTests
 	End Sub
 
 	''' <summary>
-	''' A file with an error leaves no model loaded and says why, naming the line.
+	''' A file with an error, retrieved while another model is loaded, leaves no model loaded and
+	''' says why, naming the line.
 	''' </summary>
 	<Theory>
 	<InlineData("Variables x, z;" & vbLf & "Equations c, obj;" & vbLf & "c.. x =l= 2;" & vbLf & "obj.. z =e= x +* 2;", "Line 4: unexpected '*'")>
@@ -106,8 +107,11 @@ Public Class GamsTests
 	<InlineData("Variables x, z;" & vbLf & "Equations c, obj;" & vbLf & "c.. x + z =l= 2;" & vbLf & "obj.. z =e= x;" & vbLf & "solve m using nlp minimizing z;", "Line 5: the objective variable 'z' must be defined")>
 	Public Sub RetrieveOfABadFileLeavesNoModelAndSaysWhy(ByVal model As String, ByVal message As String)
 		ProgramThread.Run(Sub()
+			Retrieve("Variables x;" & vbLf & "Equations c;" & vbLf & "c.. x =l= 2;")
+			Assert.True(ModelLoaded)
 			Retrieve(model, "OK")
 			Assert.False(ModelLoaded)
+			Assert.Equal("No model loaded.", frmMain.DefInstance.sbStatus.Panels(0).Text)
 			Assert.Null(gamsReader)
 			Assert.Contains(message, ModalAnswers.Seen(1))
 		End Sub)
