@@ -388,11 +388,16 @@ Partial Friend Class frmPointsWorkshop
     ''' The grid commits an edited value when the current cell moves. A value in column 3 of
     ''' lastRow that differs from lastValue goes into the point, for the variable numbered in
     ''' column 1, on a copy of the coordinates so that the saved point (Undo) and the point's
-    ''' source keep theirs. The new cell's row and value become lastRow and lastValue.
+    ''' source keep theirs. A value that is not a number is refused and lastValue put back. The new
+    ''' cell's row and value become lastRow and lastValue.
     ''' </summary>
     Private Sub fgrdEditPoint_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrdEditPoint.CurrentCellChanged
         If fgrdEditPoint.DataSource Is Nothing OrElse lastRow >= EdPntTable.DefaultView.Count Then Exit Sub
-        If CDbl(fgrdEditPoint.Item(lastRow, 3)) <> lastValue Then
+        If Not IsNumeric(fgrdEditPoint.Item(lastRow, 3)) Then
+            MsgBox("Input must be numeric!", vbExclamation, "MProbe: Edit Point")
+            fgrdEditPoint.Item(lastRow, 3) = lastValue
+            fgrdEditPoint.Refresh()
+        ElseIf CDbl(fgrdEditPoint.Item(lastRow, 3)) <> lastValue Then
             CurWPoint.Coordinates = CType(CurWPoint.Coordinates.Clone(), Double())
             CurWPoint.Coordinates(CInt(fgrdEditPoint.Item(lastRow, 1))) = CDbl(fgrdEditPoint.Item(lastRow, 3))
             CurWPoint.SINFNINFValid = False
@@ -411,6 +416,16 @@ Partial Friend Class frmPointsWorkshop
         CurWPoint.GradientValid = False
         GetCurWPoint()
         UpdateGrid()
+    End Sub
+
+    ''' <summary>
+    ''' The common buttons overlap both mode frames and stay on top of the one shown. Under Mono a
+    ''' frame shown later is stacked above them, and BringToFront moves only a control that is
+    ''' not first already.
+    ''' </summary>
+    Private Sub fraPointMode_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fraPointModeInfo.VisibleChanged, fraPointModeEdit.VisibleChanged, MyBase.Activated
+        fraCommon.SendToBack()
+        fraCommon.BringToFront()
     End Sub
 
     Private Sub frmPointsWorkshop_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

@@ -138,6 +138,26 @@ Public Class PointsTests
 		End Sub)
 	End Sub
 
+	''' <summary>A coordinate that is not a number is refused with a message and keeps its value; editing goes on.</summary>
+	<Fact>
+	Public Sub ANonNumericCoordinateIsRefused()
+		ProgramThread.Run(Sub()
+			Dim ws As frmPointsWorkshop = OpenWorkshop()
+			' The lower bounds point is copied to a user-defined point under the name offered.
+			ModalAnswers.Queue("OK")
+			ws.cmdEdit.PerformClick()
+			ws.fgrdEditPoint.CurrentCell = New DataGridCell(1, 3)
+			ws.fgrdEditPoint.Item(1, 3) = "abc"
+			ModalAnswers.Queue("OK")
+			ws.fgrdEditPoint.CurrentCell = New DataGridCell(0, 3)
+			Assert.Contains("Input must be numeric!", ModalAnswers.Seen(0))
+			Assert.Equal(-5.0, CDbl(ws.fgrdEditPoint.Item(1, 3)))
+			ws.fgrdEditPoint.Item(0, 3) = 0.15
+			ws.fgrdEditPoint.CurrentCell = New DataGridCell(1, 3)
+			Assert.Equal({0.15, -5.0}, CurWPoint.Coordinates)
+		End Sub)
+	End Sub
+
 	<Fact>
 	Public Sub ProfileTakesPointAFromTheWorkshopAndPointBFromAFile()
 		ProgramThread.Run(Sub()
