@@ -274,7 +274,7 @@ Friend Class frmChangeSamplingBehavior
     End Sub
 
 
-    Private Sub frmChangeSamplingBehavior_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmChangeSamplingBehavior_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         ' A negative index means no constraint is selected, so the dialog closes at once.
         If GlobalCurrentConstraint < 0 Then
             Me.Close()

@@ -72,13 +72,13 @@ Partial Class frmFeasible
 		Me.cmdCancel.Name = "cmdCancel"
 		Me.cmdCancel.TabIndex = 6
 		Me.cmdCancel.Text = "Cancel"
-		Me.ClientSize = New System.Drawing.Size(320, 193)
 		Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblProgress, Me.lblNumPoints, Me.txtNumPoints, Me.lblMaxIterations, Me.txtMaxIterations, Me.lblSINFTolerance, Me.txtSINFTolerance, Me.lblMovementTolerance, Me.txtMovementTolerance, Me.cmdOK, Me.cmdStop, Me.cmdCancel})
 		' Only OK and Cancel end the wait of the caller, so the form has no close box.
 		Me.ControlBox = False
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
 		Me.Name = "frmFeasible"
 		Me.Text = "Constraint Consensus"
+		Me.ClientSize = New System.Drawing.Size(320, 193)
 		Me.ResumeLayout(False)
 	End Sub
 	Public WithEvents lblProgress As System.Windows.Forms.Label

@@ -80,7 +80,7 @@ Friend Class frmPointFuncEvalErrs
         Me.Close()
     End Sub
 
-    Private Sub frmPointFuncEvalErrs_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmPointFuncEvalErrs_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         ' Both lists start with -1 only when this point had no evaluation errors.
         If ((CurWPoint.FuncErrListObjs(0) = -1) And (CurWPoint.FuncErrListCons(0) = -1)) Then
             MsgBox("There are no errors to show!")

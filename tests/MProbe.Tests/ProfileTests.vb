@@ -140,8 +140,7 @@ solve m using nlp minimizing z;
 	End Sub
 
 	''' <summary>
-	''' At the middle point (0, 0) lg and obj fail: each button lists its own. The window fills itself
-	''' on activation, which a display without a window manager never sends, so the test sends it.
+	''' At the middle point (0, 0) lg and obj fail: each button lists its own, under the point's name.
 	''' </summary>
 	<Fact>
 	Public Sub PointErrorsWindowListsTheFunctionsThatFail()
@@ -151,7 +150,6 @@ solve m using nlp minimizing z;
 			Assert.Equal({"1", "1"}, {ws.lblFuncEvalErrsCons.Text, ws.lblFuncEvalErrsObjs.Text})
 			Dim errs As frmPointFuncEvalErrs = frmPointFuncEvalErrs.DefInstance
 			Dim listed As New List(Of String)
-			AddHandler errs.Shown, Sub() GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(errs, {EventArgs.Empty})
 			AddHandler errs.FormClosing, Sub() listed.Add(errs.txtPntName.Text & ": " & String.Join(",", errs.lstFunctions.Items.Cast(Of Object)()))
 			ModalAnswers.Queue("Close")
 			ws.cmdViewFuncEvalErrsCons.PerformClick()
