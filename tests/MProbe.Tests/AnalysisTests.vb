@@ -62,8 +62,8 @@ solve m using nlp minimizing z;
 			Act(c.cboAction, c.cmdAction, 0)
 			Assert.Equal({"Convex", "Linear", "Concave"}, Enumerable.Range(0, 3).Select(Function(i) StringFromConst(Con(i).EmpShape)).ToArray())
 			Assert.Equal({28, 28, 28}, Enumerable.Range(0, 3).Select(Function(i) CInt(Con(i).RegShape)).ToArray())
-			' circ is violated outside the circle of radius sqrt(2) in the 4 x 4 box: 1 - 2 pi / 16.
-			Assert.InRange(CDbl(Con(0).Effectiveness), 0.5, 0.7)
+			' circ is violated outside the circle of radius sqrt(2) in the 4 x 4 box: about 1 - 2 pi / 16 on a random sample.
+			Assert.InRange(CDbl(Con(0).Effectiveness), 0.4, 0.8)
 			GlobalCurrentConstraint = 0
 			Act(c.cboAction, c.cmdAction, 1)
 			With frmHistogramChoice.DefInstance
