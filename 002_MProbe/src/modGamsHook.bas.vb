@@ -14,8 +14,8 @@ Module modGamsHook
 	Private Const realNegativeInfinityGams As Double = -GAMSFileReaderNET.GAMSModel.Infinity
 	
 	''' <summary>
-	''' File > Retrieve GAMS Model: closes the loaded model, then reads the chosen file. A file that cannot be read leaves no
-	''' model loaded and says why.
+	''' File > Retrieve GAMS Model: closes the loaded model, then reads the chosen file. A file that
+	''' cannot be read leaves no model loaded and says why.
 	''' </summary>
 	Public Sub GetStarted()
 		Dim fileName As String

@@ -10,9 +10,9 @@ Module modMPSHook
 	End Sub
 
 	''' <summary>
-	''' File > Retrieve MPS Model: closes the loaded model, then reads the chosen file and fills stats, Varb, Con and Obj. Every
-	''' row is linear and every objective is minimized, as MPS states no sense. A malformed file
-	''' leaves no model and says why.
+	''' File > Retrieve MPS Model: closes the loaded model, then reads the chosen file and fills
+	''' stats, Varb, Con and Obj. Every row is linear and every objective is minimized, as MPS states
+	''' no sense. A malformed file leaves no model and says why.
 	''' </summary>
 	Sub GetStarted()
 		Dim i As Integer
