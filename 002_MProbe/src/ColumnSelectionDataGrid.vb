@@ -24,8 +24,8 @@ Public Class ColumnSelectionDataGrid
         Dim testLocation As Point = New Point(e.X, e.Y)
         Dim info As HitTestInfo
         ' With no current row, clicks go straight to the base grid and no column selection
-        ' changes.
-        If Me.CurrentRowIndex = -1 Then
+        ' changes. A grid with no rows has none, whatever CurrentRowIndex keeps under Mono.
+        If Me.CurrentRowIndex = -1 OrElse Me.ListManager.Count = 0 Then
             MyBase.OnMouseDown(e)
             Exit Sub
         End If
@@ -82,6 +82,16 @@ Public Class ColumnSelectionDataGrid
             Me.Invalidate()
         End If
 
+    End Sub
+    ''' <summary>
+    ''' Entering and leaving the base grid start and end an edit of its current row: a grid with no
+    ''' rows has none to edit.
+    ''' </summary>
+    Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
+        If Me.ListManager IsNot Nothing AndAlso Me.ListManager.Count > 0 Then MyBase.OnEnter(e)
+    End Sub
+    Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
+        If Me.ListManager IsNot Nothing AndAlso Me.ListManager.Count > 0 Then MyBase.OnLeave(e)
     End Sub
     Private Sub ClearRowSelections()
         Dim dt As DataTable

@@ -21,7 +21,7 @@ solve m using nlp minimizing z;
 
 	''' <summary>Loads the model (or the one given) through File > Retrieve GAMS Model and sets 40 lines in Setup > Sampling.</summary>
 	Friend Shared Sub Retrieve(Optional ByVal text As String = Model)
-		Dim fileName As String = Path.Combine(Path.GetTempPath(), "analysis.gms")
+		Dim fileName As String = Path.Combine(TestFiles.Folder, "analysis.gms")
 		IO.File.WriteAllText(fileName, text)
 		ModalAnswers.Queue(fileName)
 		frmMain.DefInstance.mnuFileStartGams_Click(Nothing, EventArgs.Empty)
@@ -150,6 +150,28 @@ solve m using nlp minimizing z;
 			v.cboSortOrder.SelectedIndex = 1
 			Dim view As Data.DataView = CType(v.fgrdVariables.DataSource, Data.DataTable).DefaultView
 			Assert.Equal({"y", "x"}, {view(0)(0), view(1)(0)})
+		End Sub)
+	End Sub
+
+	''' <summary>
+	''' A workshop grid with no rows, filtered to none or new after its model is closed, takes and
+	''' loses the focus and takes a click: no current row is left to edit or read.
+	''' </summary>
+	<Fact>
+	Public Sub WorkshopGridWithNoRowsTakesAClick()
+		ProgramThread.Run(Sub()
+			Retrieve()
+			frmMain.DefInstance.mnuWSVariables_Click(Nothing, EventArgs.Empty)
+			Dim v As frmSortVariables = frmSortVariables.DefInstance
+			v.cboShowOnly.SelectedIndex = 1
+			Assert.Equal("type: binary: 0 of 2 variables visible", v.cboShowOnly.Text & ": " & v.lblNumVisible.Text)
+			v.cmdShowOnly.Select()
+			v.fgrdVariables.Select()
+			Dim mouseDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+			mouseDown.Invoke(v.fgrdVariables, {New MouseEventArgs(MouseButtons.Left, 1, 100, 100, 0)})
+			v.cmdShowOnly.Select()
+			frmMain.DefInstance.mnuFileCloseCurrentModel_Click(Nothing, EventArgs.Empty)
+			mouseDown.Invoke(frmSortVariables.DefInstance.fgrdVariables, {New MouseEventArgs(MouseButtons.Left, 1, 100, 100, 0)})
 		End Sub)
 	End Sub
 End Class
