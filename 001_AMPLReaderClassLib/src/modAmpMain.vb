@@ -112,11 +112,7 @@ Friend Class modAmpMain
 	''' if it was launched.
 	''' </summary>
 	Public Function GetStarted() As Boolean
-		If AMPLPath = "" Then
-			AMPLPath = getFilePath(2)
-			If AMPLPath = "" Then Return False
-			CreateSettingsFile()
-		End If
+		If Not FindAMPL() Then Return False
 		On Error GoTo LaunchFailed
 		Shell(Chr(34) & AMPLPath & Chr(34), AppWinStyle.MinimizedNoFocus)
 		Return True
@@ -125,11 +121,24 @@ LaunchFailed:
 	End Function
 	
 	''' <summary>
-	''' Asks for the model and data files, has AMPL write the model through genmodel, waits for it
-	''' and reads the model. Returns 1 on success and -1 otherwise.
+	''' AMPLPath from settings.cfg, or asked for and kept there. False if the question is cancelled.
+	''' </summary>
+	Private Function FindAMPL() As Boolean
+		If AMPLPath = "" Then
+			AMPLPath = getFilePath(2)
+			If AMPLPath = "" Then Return False
+			CreateSettingsFile()
+		End If
+		Return True
+	End Function
+	
+	''' <summary>
+	''' Finds AMPL as GetStarted does, asks for the model and data files, has AMPL write the model
+	''' through genmodel, waits for it and reads the model. Returns 1 on success and -1 otherwise.
 	''' </summary>
 	Public Function OpenModel() As Integer
 		Dim idProg As Integer
+		If Not FindAMPL() Then Return -1
 		ModelPath = getFilePath(0)
 		If ModelPath = "" Then Return -1
 		DataPath = getFilePath(1)

@@ -9,8 +9,8 @@ Public Class AmplTests
 	Private Shared ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
 	Private Shared ReadOnly AmplExe As String = Path.Combine(Folder, "ampl.exe")
 	Private Shared ReadOnly Settings As String = Path.Combine(Folder, "settings.cfg")
-	Private Shared ReadOnly ModelFile As String = Path.Combine(Path.GetTempPath(), "ampltest.mod")
-	Private Shared ReadOnly DataFile As String = Path.Combine(Path.GetTempPath(), "ampltest.dat")
+	Private Shared ReadOnly ModelFile As String = Path.Combine(TestFiles.Folder, "ampltest.mod")
+	Private Shared ReadOnly DataFile As String = Path.Combine(TestFiles.Folder, "ampltest.dat")
 
 	' Declared out of order: the translator puts x (nonlinear in both), y (objective only), z and
 	' n (constraints only), then b (binary) and k (integer), and c_nl before the linear constraints.
@@ -66,6 +66,18 @@ Public Class AmplTests
 			Assert.Equal(1, CInt(ModLang))
 			Assert.Equal("Model: AMPL", frmMain.DefInstance.sbStatus.Panels(0).Text)
 			Assert.Equal({6, 1, 1, 4, 1, 1, 1, 1, 12, 4}, {stats.n_var, stats.nbv, stats.niv, stats.n_con, stats.n_obj, stats.nlo, stats.nranges, stats.nlc, stats.nzc, stats.nzo})
+		End Sub)
+	End Sub
+
+	<Fact>
+	Public Sub RetrieveAsksForAmplWhenNoneIsKnown()
+		ProgramThread.Run(Sub()
+			If IO.File.Exists(Settings) Then IO.File.SetAttributes(Settings, FileAttributes.Normal) : IO.File.Delete(Settings)
+			ModalAnswers.Queue(AmplExe, ModelFile, DataFile)
+			frmMain.DefInstance.mnuFileOpenAmpl.PerformClick()
+			Assert.Contains("Where is AMPL.exe?", ModalAnswers.Seen(0))
+			Assert.Contains(AmplExe, IO.File.ReadAllText(Settings))
+			Assert.Equal({6, 4}, {stats.n_var, stats.n_con})
 		End Sub)
 	End Sub
 
