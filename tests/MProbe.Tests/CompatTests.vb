@@ -4,7 +4,7 @@
 Public Class CompatTests
 	<Fact>
 	Public Sub TraceHistogramLineRightAlignsEachTextInItsWidth()
-		Dim fileName As String = Path.Combine(Path.GetTempPath(), "compattest.trc")
+		Dim fileName As String = Path.Combine(TestFiles.Folder, "compattest.trc")
 		Dim cell As String = "12", limit As String = "1.5", count As String = New String("x"c, 30)
 		File.Delete(fileName)
 		ProgramThread.Run(Sub()

@@ -24,7 +24,7 @@ ENDATA
 "
 
 	Private Shared Sub Retrieve()
-		Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "formstest.mps")
+		Dim path As String = IO.Path.Combine(TestFiles.Folder, "formstest.mps")
 		IO.File.WriteAllText(path, Model)
 		ProgramThread.Run(Sub()
 			ModalAnswers.Queue(path)

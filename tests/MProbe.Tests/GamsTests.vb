@@ -9,7 +9,7 @@ Public Class GamsTests
 	''' dialog and then the given windows.
 	''' </summary>
 	Private Shared Sub Retrieve(ByVal model As String, ParamArray answers() As String)
-		Dim fileName As String = Path.Combine(Path.GetTempPath(), "gamstest.gms")
+		Dim fileName As String = Path.Combine(TestFiles.Folder, "gamstest.gms")
 		IO.File.WriteAllText(fileName, model)
 		Dim all As New Collections.Generic.List(Of String) From {fileName}
 		all.AddRange(answers)

@@ -40,6 +40,14 @@ Public Module ProgramThread
 End Module
 
 ''' <summary>
+''' The folder of the models, trace and point files that the tests write: one under the test
+''' output folder, so that test runs of other checkouts on the same machine never share them.
+''' </summary>
+Public Module TestFiles
+	Public ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "files")).FullName
+End Module
+
+''' <summary>
 ''' Answers the modal windows that the code opens, in order, as they appear: a path (starting with
 ''' "/") fills and accepts a file dialog; any other answer clicks the button with that text ("OK",
 ''' "Cancel", "Yes", "No", or a button of the program's own dialogs). Call it inside

@@ -63,7 +63,7 @@ ENDATA
 
 	''' <summary>Writes the text to an .mps file and loads it through File > Retrieve MPS Model, answering the dialogs.</summary>
 	Private Shared Sub Retrieve(ByVal text As String, ParamArray moreAnswers() As String)
-		Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "mpstest.mps")
+		Dim path As String = IO.Path.Combine(TestFiles.Folder, "mpstest.mps")
 		IO.File.WriteAllText(path, text)
 		ProgramThread.Run(Sub()
 			ModalAnswers.Queue({path}.Concat(moreAnswers).ToArray())

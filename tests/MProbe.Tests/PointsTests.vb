@@ -28,7 +28,7 @@ Public Class PointsTests
 	End Function
 
 	Friend Shared Function NewFile(ByVal name As String, Optional ByVal text As String = Nothing) As String
-		Dim fileName As String = Path.Combine(Path.GetTempPath(), name)
+		Dim fileName As String = Path.Combine(TestFiles.Folder, name)
 		If text Is Nothing Then File.Delete(fileName) Else File.WriteAllText(fileName, text)
 		Return fileName
 	End Function

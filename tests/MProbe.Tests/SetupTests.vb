@@ -21,7 +21,7 @@ Public Class SetupTests
 
 	''' <summary>Loads the model through File > Retrieve GAMS Model and sets 40 lines in Setup > Sampling.</summary>
 	Private Shared Sub Retrieve()
-		Dim fileName As String = Path.Combine(Path.GetTempPath(), "setup.gms")
+		Dim fileName As String = Path.Combine(TestFiles.Folder, "setup.gms")
 		File.WriteAllText(fileName, Model)
 		ModalAnswers.Queue(fileName)
 		frmMain.DefInstance.mnuFileStartGams_Click(Nothing, EventArgs.Empty)
@@ -182,7 +182,7 @@ Public Class SetupTests
 				Assert.True(workshops(i - 1).Visible)
 			Next i
 			frmMain.DefInstance.mnuFileCloseCurrentModel_Click(Nothing, EventArgs.Empty)
-			ModalAnswers.Queue(Path.Combine(Path.GetTempPath(), "setup.gms"))
+			ModalAnswers.Queue(Path.Combine(TestFiles.Folder, "setup.gms"))
 			click(0)
 			Assert.True(ModelLoaded)
 			Assert.Equal("Model: setup.gms", bar.Panels(0).Text)

@@ -19,10 +19,10 @@ RHS
     RHS       LIM          4
 ENDATA
 "
-	Private ReadOnly TracePath As String = Path.Combine(Path.GetTempPath(), "tracetest.txt")
+	Private ReadOnly TracePath As String = Path.Combine(TestFiles.Folder, "tracetest.txt")
 
 	Public Sub New()
-		Dim modelPath As String = Path.Combine(Path.GetTempPath(), "tracetest.mps")
+		Dim modelPath As String = Path.Combine(TestFiles.Folder, "tracetest.mps")
 		File.WriteAllText(modelPath, Model)
 		File.Delete(TracePath)
 		File.Delete(TracePath & ".seen")
@@ -95,7 +95,7 @@ ENDATA
 	''' </summary>
 	<Fact>
 	Public Sub ViewShowsTheWholeFileAndTracingResumes()
-		Dim viewerDir As String = Path.Combine(Path.GetTempPath(), "traceviewer")
+		Dim viewerDir As String = Path.Combine(TestFiles.Folder, "traceviewer")
 		Directory.CreateDirectory(viewerDir)
 		Dim viewer As String = Path.Combine(viewerDir, "notepad.exe")
 		File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "sleep 1; cp ""$*"" ""$*.seen""" & vbLf)
