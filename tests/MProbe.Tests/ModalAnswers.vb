@@ -12,6 +12,12 @@ Public Module ProgramThread
 
 	Public Sub Run(ByVal body As Action)
 		If MainWindow Is Nothing Then
+			' Mono's file dialogs keep their settings in $HOME/.mono/mwf_config, which every Mono
+			' program of the user reads and rewrites: this run keeps its own beside its files.
+			Dim config As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig+MWFConfigInstance")
+			For Each name As String In {"default_file_name", "full_file_name"}
+				config.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Path.Combine(TestFiles.Folder, "mwf_config"))
+			Next
 			Dim shown As New Threading.ManualResetEvent(False)
 			Dim ui As New Threading.Thread(Sub()
 				MainWindow = frmMain.DefInstance
