@@ -77,7 +77,7 @@
         '
         'Timer1
         '
-        Me.Timer1.Enabled = True
+        Me.Timer1.Enabled = False
         Me.Timer1.SynchronizingObject = Me
         '
         'progRegionAnalysis

@@ -57,7 +57,8 @@ Friend Class frmProgress
     End Sub
 
     ''' <summary>
-    ''' SynchronizingObject is the form, so this runs on the form's thread every 10 ms.
+    ''' SynchronizingObject is the form, so this runs on the form's thread every 10 ms. Load starts
+    ''' it: before the form has its window, Mono runs the tick on a pool thread.
     ''' </summary>
     Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
         Me.BringToFront()
