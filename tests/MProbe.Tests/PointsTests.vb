@@ -198,6 +198,9 @@ Public Class PointsTests
 	Public Sub NearFeasiblePointActionFindsAPointThatSatisfiesC()
 		ProgramThread.Run(Sub()
 			Dim ws As frmPointsWorkshop = OpenWorkshop()
+			' The search starts from random points: a fixed sequence, from which it finds one.
+			Rnd(-1)
+			Randomize(1)
 			ModalAnswers.Queue("OK", "OK")
 			AnalysisTests.AnswerFeasible(Sub() ws.cboPointAction.SelectedIndex = 8)
 			Assert.Equal("MProbe Near-feasible point found.", ModalAnswers.Seen(0).Trim())
