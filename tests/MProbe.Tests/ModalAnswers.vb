@@ -9,19 +9,23 @@ Imports System.Collections.Generic
 ''' </summary>
 Public Module ProgramThread
 	Private MainWindow As frmMain
+	' What escaped to the message loop, which Mono otherwise reports in a dialog that waits for ever.
+	Private Escaped As Exception
 
 	Public Sub Run(ByVal body As Action)
 		If MainWindow Is Nothing Then
-			' Mono's file dialogs keep their settings in $HOME/.mono/mwf_config, which every Mono
-			' program of the user reads and rewrites: this run keeps its own beside its files.
-			Dim config As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig+MWFConfigInstance")
-			For Each name As String In {"default_file_name", "full_file_name"}
-				config.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Path.Combine(TestFiles.Folder, "mwf_config"))
-			Next
 			Dim shown As New Threading.ManualResetEvent(False)
 			Dim ui As New Threading.Thread(Sub()
+				' Mono's file dialogs keep their settings in $HOME/.mono/mwf_config, which every Mono
+				' program of the user reads and rewrites: this run keeps its own beside its files.
+				' This starts Mono's X driver, which belongs on this thread.
+				Dim config As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig+MWFConfigInstance")
+				For Each name As String In {"default_file_name", "full_file_name"}
+					config.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Path.Combine(TestFiles.Folder, "mwf_config"))
+				Next
 				MainWindow = frmMain.DefInstance
 				AddHandler MainWindow.Shown, Sub() shown.Set()
+				AddHandler Application.ThreadException, Sub(sender, e) Escaped = e.Exception
 				Application.Run(MainWindow)
 			End Sub)
 			ui.IsBackground = True
@@ -41,6 +45,8 @@ Public Module ProgramThread
 				failure = ex
 			End Try
 		End Sub))
+		If failure Is Nothing Then failure = Escaped
+		Escaped = Nothing
 		If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
 	End Sub
 End Module
@@ -108,7 +114,19 @@ Public Module ModalAnswers
 			If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then button = c
 			If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then fileBox = c
 			If TypeOf c Is Label Then shownText &= " " & c.Text
+			If c.GetType().Name = "MWFFileView" Then KeepRecentFilesInTheRunsFolder(c)
 			FindControls(c, text, button, fileBox, shownText)
 		Next
+	End Sub
+
+	''' <summary>
+	''' A file dialog adds the file it accepts to $HOME/.recently-used, which every Mono program of
+	''' the user reads and rewrites: this run keeps its own beside its files.
+	''' </summary>
+	Private Sub KeepRecentFilesInTheRunsFolder(ByVal fileView As Control)
+		Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+		Dim vfs As Object = fileView.GetType().GetField("vfs", flags).GetValue(fileView)
+		Dim fileSystem As Object = vfs.GetType().GetField("fileSystem", flags).GetValue(vfs)
+		fileSystem.GetType().GetField("recently_used_path", flags).SetValue(fileSystem, Path.Combine(TestFiles.Folder, ".recently-used"))
 	End Sub
 End Module
