@@ -609,7 +609,7 @@ LaunchFailed:
 
 		For relNum = 0 To stats.n_con - 1
 			gradLen = myGetCgrad(relNum, grad)
-			If gradLen <= 0 Then Exit For
+			If gradLen <= 0 Then Continue For
 			ReDim Con(relNum).varNum(gradLen - 1)
 			For indx = 0 To gradLen - 1
 				Varno = grad(indx)
@@ -632,7 +632,7 @@ LaunchFailed:
 		
 		For relNum = 0 To stats.n_obj - 1
 			gradLen = myGetOgrad(relNum, grad)
-			If gradLen <= 0 Then Exit For
+			If gradLen <= 0 Then Continue For
 			ReDim Obj(relNum).varNum(gradLen - 1)
 			For indx = 0 To gradLen - 1
 				Varno = grad(indx)
@@ -727,7 +727,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ObjNumVarbs(ByVal objNum As Integer, ByRef num As Integer) As Integer
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			num = 0
 			ObjNumVarbs = 2
 			Exit Function
@@ -737,7 +737,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ObjNumBinVarbs(ByVal objNum As Integer, ByRef num As Integer) As Integer
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			ObjNumBinVarbs = 0
 			ObjNumBinVarbs = 2
 			Exit Function
@@ -747,7 +747,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ObjNumRealVarbs(ByVal objNum As Integer, ByRef num As Integer) As Integer
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			ObjNumRealVarbs = 0
 			ObjNumRealVarbs = 2
 			Exit Function
@@ -757,7 +757,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ObjNumIntVarbs(ByVal objNum As Integer, ByRef num As Integer) As Integer
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			ObjNumIntVarbs = 0
 			ObjNumIntVarbs = 2
 			Exit Function
@@ -771,7 +771,7 @@ LaunchFailed:
 	''' </summary>
 	Public Function ObjVarbs(ByRef Varb() As Integer, ByVal objNum As Integer) As Integer
 		Dim indx As Integer
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			ObjVarbs = 2
 			Exit Function
 		End If
@@ -783,7 +783,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ObjShape(ByVal objNum As Integer, ByRef shape As AmplReader.constValue) As Integer
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			ObjShape = 50
 			ObjShape = 2
 			Exit Function
@@ -793,7 +793,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ObjSense(ByVal objNum As Integer, ByRef sense As Integer) As Integer
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			ObjSense = 50
 			ObjSense = 2
 			Exit Function
@@ -804,7 +804,7 @@ LaunchFailed:
 	
 	Public Function ObjConst(ByVal objNum As Integer, ByRef x As Double) As Integer
 		
-		If objNum > stats.n_obj Or objNum < 0 Then
+		If objNum >= stats.n_obj Or objNum < 0 Then
 			x = 0
 			ObjConst = 2
 			Exit Function
@@ -814,7 +814,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConName(ByVal conNum As Integer, ByRef name As String) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			name = ""
 			ConName = 3
 			Exit Function
@@ -825,7 +825,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConNumVarbs(ByVal conNum As Integer, ByRef num As Integer) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			num = 0
 			ConNumVarbs = 3
 			Exit Function
@@ -835,7 +835,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConNumBinVarbs(ByVal conNum As Integer, ByRef num As Integer) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			num = 0
 			ConNumBinVarbs = 3
 			Exit Function
@@ -845,7 +845,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConNumRealVarbs(ByVal conNum As Integer, ByRef num As Integer) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			num = 0
 			ConNumRealVarbs = 3
 			Exit Function
@@ -855,7 +855,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConNumIntVarbs(ByVal conNum As Integer, ByRef num As Integer) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			num = 0
 			ConNumIntVarbs = 3
 			Exit Function
@@ -867,7 +867,7 @@ LaunchFailed:
 	
 	Public Function ConVarbs(ByRef Varb() As Integer, ByVal conNum As Integer) As Integer
 		Dim indx As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			ConVarbs = 3
 			Exit Function
 		End If
@@ -879,7 +879,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConShape(ByVal conNum As Integer, ByRef shape As Integer) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			shape = 50
 			ConShape = 3
 			Exit Function
@@ -889,7 +889,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConType(ByVal conNum As Integer, ByRef type As Integer) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			type = 50
 			ConType = 3
 			Exit Function
@@ -899,7 +899,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConLBound(ByVal conNum As Integer, ByRef bound As Double) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			bound = 50
 			ConLBound = 3
 			Exit Function
@@ -909,7 +909,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function ConUBound(ByVal conNum As Integer, ByRef bound As Double) As Integer
-		If conNum > stats.n_con Or conNum < 0 Then
+		If conNum >= stats.n_con Or conNum < 0 Then
 			bound = 50
 			ConUBound = 3
 			Exit Function
@@ -919,7 +919,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function VarbName(ByVal varNum As Integer, ByRef name As String) As Integer
-		If varNum > stats.n_var Or varNum < 0 Then
+		If varNum >= stats.n_var Or varNum < 0 Then
 			name = ""
 			VarbName = 4
 			Exit Function
@@ -929,7 +929,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function VarbType(ByVal varNum As Integer, ByRef type As Integer) As Integer
-		If varNum > stats.n_var Or varNum < 0 Then
+		If varNum >= stats.n_var Or varNum < 0 Then
 			type = 50
 			VarbType = 4
 			Exit Function
@@ -939,7 +939,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function VarbLBound(ByVal varNum As Integer, ByRef bound As Double) As Integer
-		If varNum > stats.n_var Or varNum < 0 Then
+		If varNum >= stats.n_var Or varNum < 0 Then
 			bound = 0
 			VarbLBound = 4
 			Exit Function
@@ -949,7 +949,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function VarbUBound(ByVal varNum As Integer, ByRef bound As Double) As Integer
-		If varNum > stats.n_var Or varNum < 0 Then
+		If varNum >= stats.n_var Or varNum < 0 Then
 			bound = 0
 			VarbUBound = 4
 			Exit Function
@@ -959,7 +959,7 @@ LaunchFailed:
 	End Function
 	
 	Public Function VarbNumOfConst(ByVal varNum As Integer, ByRef num As Integer) As Integer
-		If varNum > stats.n_var Or varNum < 0 Then
+		If varNum >= stats.n_var Or varNum < 0 Then
 			num = 0
 			VarbNumOfConst = 4
 			Exit Function
@@ -970,7 +970,7 @@ LaunchFailed:
 	
 	Public Function VarbConst(ByRef Cons() As Integer, ByVal varNum As Integer) As Integer
 		Dim i As Integer
-		If varNum > stats.n_var Or varNum < 0 Then
+		If varNum >= stats.n_var Or varNum < 0 Then
 			VarbConst = 4
 			Exit Function
 		End If
