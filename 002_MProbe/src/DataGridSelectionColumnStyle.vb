@@ -29,14 +29,24 @@ Public Class DataGridSelectionColumnStyle
         _hiLight = HiLight
     End Sub
     Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal backBrush As System.Drawing.Brush, ByVal foreBrush As System.Drawing.Brush, ByVal alignToRight As Boolean)
+        Dim ownBrushes As Boolean = False
         ' Selection outranks highlighting.
         If _Selections.Contains(_column) Or _grid.IsSelected(rowNum) Then
             backBrush = New SolidBrush(_selectionBackColor)
             foreBrush = New SolidBrush(_selectionForeColor)
+            ownBrushes = True
         ElseIf _hiLight Then
             backBrush = New SolidBrush(_hiLightBackColor)
             foreBrush = New SolidBrush(_hiLightForeColor)
+            ownBrushes = True
         End If
-        MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
+        Try
+            MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
+        Finally
+            If ownBrushes Then
+                backBrush.Dispose()
+                foreBrush.Dispose()
+            End If
+        End Try
     End Sub
 End Class
