@@ -66,8 +66,8 @@ Friend Class Histogram
 	Public Sub AcceptDataPoint(ByRef Point As Double)
 		Dim goOn As Integer
 		Dim numCells As Integer
-		If Point < MinPt Then MinPt = Point
-		If Point > MaxPt Then MaxPt = Point
+		If NumPts = 0 Or Point < MinPt Then MinPt = Point
+		If NumPts = 0 Or Point > MaxPt Then MaxPt = Point
 		NumPts = NumPts + 1
 		'Prevent overflow in sum and sum^2
 		If System.Math.Abs(SumPts) > MyBiggestDouble - System.Math.Abs(Point) Then
@@ -217,12 +217,12 @@ Friend Class Histogram
 	
 	Public Function GetAvgStdDev(ByRef myAvg As Double, ByRef myStdDev As Double) As Object
 		If SumOverflow = 1 Then
-			myAvg = "Overflow"
-			myStdDev = "Overflow"
+			myAvg = Double.NaN
+			myStdDev = Double.NaN
 		Else
 			myAvg = SumPts / NumPts
 			If PointSquaredOverflow = 1 Then
-				myStdDev = "Overflow"
+				myStdDev = Double.NaN
 			Else
 				' Sample standard deviation from the running sums. For points 1, 2, 3: sum 6,
 				' squares 14, (14 - 36/3) / 2 = 1, so the result is 1.
