@@ -64,8 +64,8 @@ Friend Class frmChangeABound
 		If Varb(var).Type = 8 Or Varb(var).Type = 7 Then ' Integer type
 			vb = CDbl(Me.txtNewLwrBnd.Text)
 			vc = CDbl(Me.txtNewUprBnd.Text)
-			newLwr = RoundRight(vb)
-			newUpr = RoundRight(vc)
+			newLwr = System.Math.Ceiling(vb)
+			newUpr = System.Math.Floor(vc)
 			' Rounded values go back into the boxes because every later check and the save read
 			' the boxes, not vb and vc.
 			If newLwr <> vb Or newUpr <> vc Then
