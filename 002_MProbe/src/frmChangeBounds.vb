@@ -95,8 +95,8 @@ Friend Class frmChangeBounds
 			Exit Sub
 		End If
 		
-		Dim RoundedLwr As Double = RoundRight(LwrBound)
-		Dim RoundedUpr As Double = RoundRight(UprBound)
+		Dim RoundedLwr As Double = System.Math.Ceiling(LwrBound)
+		Dim RoundedUpr As Double = System.Math.Floor(UprBound)
 		
 		If RoundedLwr <> LwrBound Or RoundedUpr <> UprBound Then
 			lwr = RoundedLwr
