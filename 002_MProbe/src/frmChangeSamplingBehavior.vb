@@ -204,6 +204,7 @@ Friend Class frmChangeSamplingBehavior
             frmSortConstraints.DefInstance.Show()
             frmSortConstraints.DefInstance.cboShowOnly.SelectedIndex = CType(CONSTRAINTGROUP.seeSampling, Integer)
             frmSortConstraints.DefInstance.cmdShowOnly_Click(frmSortConstraints.DefInstance.cmdShowOnly, New System.EventArgs())
+            frmSortConstraints.DefInstance.fgrdConstraints.ColSelections.Add(CONSTRAINTCOLUMNS.effectivenessColumn)
             frmSortConstraints.DefInstance.cboSortType.SelectedIndex = CType(SORTTYPE.STnumeric, Integer)
             frmSortConstraints.DefInstance.cmdSort_Click(frmSortConstraints.DefInstance.cmdSort, New System.EventArgs())
         End If
