@@ -87,10 +87,10 @@ Friend Class frmHistSetup
         Dim Result As Short
         'check if the cause of lost focus was the help button.  If so, then don't bother
         'doing all these checks.  Else, do all the checks and REALLY lose the focus
-        If TypeOf Me.ActiveControl Is System.Windows.Forms.Button Then
+        If Me.ActiveControl Is CmdHelp OrElse Me.ActiveControl Is cmdCancel OrElse Me.ActiveControl Is cmdReset Then
         Else
-            ' The checks run only when focus goes to a control that is not a button, so clicking
-            ' any button, Save and Exit included, skips them for this box.
+            ' The checks are skipped only when focus goes to Help, Cancel or Reset, so clicking
+            ' Save and Exit still checks this box.
             Result = CheckIfNumericOrBlank(CellLim(Index), PrevCellLim(Index))
             If Result = 0 Then Exit Sub
             If Trim(CellLim(Index).Text) = "" Then
@@ -121,10 +121,12 @@ Friend Class frmHistSetup
                 ' has only a lower neighbour.
                 Select Case Index
                     Case 0
-                        UpperBound = CDbl(CellLim(Index + 1).Text)
-                        If ReturnVal >= UpperBound Then
-                            MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "MProbe")
-                            iAllOK = 1
+                        If TempCellsUsed > 1 Then
+                            UpperBound = CDbl(CellLim(Index + 1).Text)
+                            If ReturnVal >= UpperBound Then
+                                MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "MProbe")
+                                iAllOK = 1
+                            End If
                         End If
                     Case 1 To TempCellsUsed - 2
                         LowerBound = CDbl(CellLim(Index - 1).Text)
