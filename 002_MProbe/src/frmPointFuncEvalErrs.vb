@@ -85,6 +85,7 @@ Friend Class frmPointFuncEvalErrs
         If ((CurWPoint.FuncErrListObjs(0) = -1) And (CurWPoint.FuncErrListCons(0) = -1)) Then
             MsgBox("There are no errors to show!")
             Me.Close()
+            Exit Sub
         End If
 
         txtPntName.Text = CurWPoint.name
