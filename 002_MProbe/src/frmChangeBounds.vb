@@ -15,7 +15,7 @@ Friend Class frmChangeBounds
 	
 	Private Sub boLower_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles boLower.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-		SetEnterToTab((KeyAscii))
+		SetEnterToTab(KeyAscii)
 		If KeyAscii = 0 Then
 			eventArgs.Handled = True
 		End If
@@ -41,7 +41,7 @@ Friend Class frmChangeBounds
 	
 	Private Sub boUpper_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles boUpper.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-		SetEnterToTab((KeyAscii))
+		SetEnterToTab(KeyAscii)
 		If KeyAscii = 0 Then
 			eventArgs.Handled = True
 		End If

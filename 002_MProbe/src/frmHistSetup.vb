@@ -69,7 +69,7 @@ Friend Class frmHistSetup
     Private Sub CellLim_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CellLim.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         Dim Index As Short = CellLim.GetIndex(eventSender)
-        SetEnterToTab((KeyAscii))
+        SetEnterToTab(KeyAscii)
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If

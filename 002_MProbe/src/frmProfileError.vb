@@ -68,7 +68,7 @@ Partial Friend Class frmProfileError
 
     Private Sub cbPtNum_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles cbPtNum.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Call SetEnterToTab((KeyAscii))
+        Call SetEnterToTab(KeyAscii)
         ' A zero key code marks the key as handled, so the combo box ignores it.
         If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub

@@ -17,7 +17,7 @@ Friend Class frmTrace
 	
 	Private Sub boFileName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles boFileName.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-		SetEnterToTab((KeyAscii))
+		SetEnterToTab(KeyAscii)
 		If KeyAscii = 0 Then
 			eventArgs.Handled = True
 		End If
