@@ -52,8 +52,8 @@ Friend Class frmProgress
             eventArgs.Cancel = True
         Else
             eventArgs.Cancel = False
+            Timer1.Close()
         End If
-        Timer1.Close()
     End Sub
 
     ''' <summary>
