@@ -446,10 +446,9 @@ NextI:
         RegionAnalysisString = ""
         If NumConvex + NumAlmost + NumNonconvex = 0 Then
             RegionAnalysisString = "No function shapes known. Unable to analyze the shape of the constrained region. "
-        End If
         ' "Convex" needs at least one convex shape and no almost convex or nonconvex ones. Every
-        ' other case without a nonconvex shape is reported as almost convex.
-        If NumNonconvex = 0 Then
+        ' other case with known shapes but no nonconvex shape is reported as almost convex.
+        ElseIf NumNonconvex = 0 Then
             If NumConvex > 0 And NumAlmost = 0 Then
                 RegionAnalysisString = RegionAnalysisString & "Region is convex. "
             Else
