@@ -54,7 +54,7 @@ Inherits System.Windows.Forms.Form
 
         KeyOut = Key
         modGlobal.SetEnterToTab(KeyOut)
-        If Key = 0 Then eventArgs.Handled = True
+        If KeyOut = 0 Then eventArgs.Handled = True
     End Sub
     Private Sub boNumLineSegs_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles boNumLineSegs.Leave
         Dim RetVal As Integer
@@ -95,7 +95,7 @@ Inherits System.Windows.Forms.Form
 
         KeyOut = Key
         modGlobal.SetEnterToTab(KeyOut)
-        If Key = 0 Then eventArgs.Handled = True
+        If KeyOut = 0 Then eventArgs.Handled = True
     End Sub
     Private Sub boNumPtsPerLine_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles boNumPtsPerLine.Leave
         Dim RetVal As Integer
