@@ -28,6 +28,7 @@ Friend Class frmSetObjectiveSense
             lstObjs.Items.Add(VB.Left(StringFromConst(Obj(j).BoundType), 3) + "    " + Obj(j).name + Space(Spaces))
         Next j
         ' Needs at least one objective; with an empty list, setting SelectedIndex to 0 throws.
+        SelId = -1
         lstObjs.SelectedIndex = 0
         SelId = 0
     End Sub
