@@ -652,8 +652,12 @@ Friend Class frmSortConstraints
     Private Sub fgrdConstraints_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fgrdConstraints.MouseUp
         ' A right click opens the sampling-enclosure change for the current constraint.
         If Not e.Button = Windows.Forms.MouseButtons.Right Then Exit Sub
-        cboAction.SelectedIndex = 4 ' change convex sampling enclosure
-        cmdAction_Click(cmdAction, New System.EventArgs()) 'do it
+        If cboAction.SelectedIndex = 4 Then
+            cmdAction_Click(cmdAction, New System.EventArgs()) 'do it
+        Else
+            ' The SelectedIndexChanged handler runs the action once the index changes.
+            cboAction.SelectedIndex = 4 ' change convex sampling enclosure
+        End If
     End Sub
 
 End Class

@@ -571,8 +571,12 @@ Friend Class frmSortVariables
             ' Columns 5 and 6 are the current bounds. Right-clicking them opens the change-bound
             ' action.
             If fgrdVariables.CurrentCell.ColumnNumber = 5 Or fgrdVariables.CurrentCell.ColumnNumber = 6 Then
-                cboAction.SelectedIndex = 0
-                cmdAction_Click(cmdAction, New System.EventArgs())
+                If cboAction.SelectedIndex = 0 Then
+                    cmdAction_Click(cmdAction, New System.EventArgs())
+                Else
+                    ' The SelectedIndexChanged handler runs the action once the index changes.
+                    cboAction.SelectedIndex = 0
+                End If
             End If
         End If
     End Sub
