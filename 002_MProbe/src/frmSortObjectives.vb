@@ -290,7 +290,7 @@ Partial Friend Class frmSortObjectives
 
     fgrdObjectives.DataSource = Nothing
 
-    ' When nothing qualifies, the table is not cleared and the grid stays unbound, so it shows no
+    ' When nothing qualifies, the table is cleared and the grid stays unbound, so it shows no
     ' rows.
     If numQual > 0 Then
 
@@ -327,6 +327,7 @@ Partial Friend Class frmSortObjectives
       GlobalCurrentObjective = CInt(fgrdObjectives(fgrdObjectives.CurrentRowIndex, 1))
       UpdateCurrentLabels()
     Else
+      objTable.Rows.Clear()
       GlobalCurrentObjective = -1
     End If
 
