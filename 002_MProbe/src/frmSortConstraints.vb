@@ -277,12 +277,12 @@ Friend Class frmSortConstraints
 			If showThis(i) Then numConsRows = numConsRows + 1
 		Next i
         fgrdConstraints.DataSource = Nothing
-        ' When nothing matches, the grid stays unbound and conTable keeps its old rows. Only the
-        ' current constraint is cleared.
+        ' When nothing matches, conTable is emptied, the grid stays unbound and the current
+        ' constraint is cleared.
+        conTable.Rows.Clear()
         If numConsRows > 0 Then
             ' do this only when we display a non null data set
             ReDim values(((conTable.Columns).Count) - 1)
-            conTable.Rows.Clear()
             For i = 0 To stats.n_con - 1
                 If showThis(i) Then
                     values(0) = Con(i).name

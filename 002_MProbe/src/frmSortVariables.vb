@@ -409,8 +409,8 @@ Friend Class frmSortVariables
             End If
         Next i
 
+        varTable.Rows.Clear()
         If numVarRows > 0 Then
-            varTable.Rows.Clear()
             For i = 0 To stats.n_var - 1
                 If normalCon(i) Then
                     varTemp(0) = Varb(i).name
