@@ -146,14 +146,14 @@ Friend Class frmStatistics
 		
 		'Find the number of objectives of each type
 		For cc = 0 To stats.n_obj - 1
-			' Only shape 11 is counted as other nonlinear here, so objective sub-counts may not
+			' Shapes outside 9, 12, 10 and 11 fall in no category, so objective sub-counts may not
 			' add up to n_obj.
 			Select Case Obj(cc).AlgShape
 				Case 9
 					n_lin_obj = n_lin_obj + 1
 				Case 12
 					n_quad_obj = n_quad_obj + 1
-				Case 11
+				Case 10, 11
 					n_gen_obj = n_gen_obj + 1
 			End Select
 		Next 
