@@ -89,7 +89,7 @@ Module modBoxApproxFeasRegion
         frmProgress.DefInstance.progRegionAnalysis.Minimum = 1
         ' k counts constraint visits across all iterations, so the bar reaches its maximum after
         ' MaxFeasibilityIterations full passes over the constraints.
-        frmProgress.DefInstance.progRegionAnalysis.Maximum = MaxFeasibilityIterations * stats.n_con
+        frmProgress.DefInstance.progRegionAnalysis.Maximum = MaxFeasibilityIterations * stats.n_con + 1
 
         k = 1
         For IterNum = 1 To MaxFeasibilityIterations
@@ -922,6 +922,7 @@ NextConstraint:
             frmFeasible.DefInstance.lblProgress.Text = "Random point " & TestNum & " of " & NumRandomPoints & "."
             frmFeasible.DefInstance.lblProgress.Refresh()
             Application.DoEvents()
+            If StopAndExit Then Exit For
 
             ' Per-coordinate schedule: state 0 draws from all of CurBound, and state 1 draws from
             ' the margin. State 2 draws within the box 10% of the time, the margin 70%, and beyond
