@@ -46,6 +46,10 @@ Friend Class frmFeasible
 
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
 		Dim caller As String = CalledFrom
+		If Not IsNumeric(txtNumPoints.Text) Then
+			MsgBox("Entries must be numeric!", , "Data Entry Error")
+			Exit Sub
+		End If
 		NumRandomPoints = CInt(txtNumPoints.Text)
 		MaxFeasibilityIterations = CInt(txtMaxIterations.Text)
 		estSINFtolerance = CDbl(txtSINFTolerance.Text)

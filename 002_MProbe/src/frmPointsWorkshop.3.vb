@@ -50,6 +50,9 @@ Partial Friend Class frmPointsWorkshop
 		' Sampling goes ahead only when frmFeasible has cleared CalledFrom. Any other value leaves
 		' the procedure without sampling.
 		If frmFeasible.DefInstance.CalledFrom <> "" Then GoTo ExitProc
+		' txtNumPoints must hold a whole number within Short range, otherwise nothing is sampled.
+		Dim NumTries As Short
+		If Not Short.TryParse(frmFeasible.DefInstance.txtNumPoints.Text, NumTries) Then GoTo ExitProc
 		
 		'show the progress form
 		frmProgress.DefInstance.Show()
@@ -57,8 +60,7 @@ Partial Friend Class frmPointsWorkshop
 		frmProgress.DefInstance.lblMessage.Text = "On iteration 1 of a possible " & frmFeasible.DefInstance.txtNumPoints.Text & "."
 		frmProgress.DefInstance.BringToFront()
 		
-		' txtNumPoints must hold a whole number within Short range, otherwise CShort throws.
-		For j = 1 To CShort(frmFeasible.DefInstance.txtNumPoints.Text)
+		For j = 1 To NumTries
 			frmProgress.DefInstance.lblMessage.Text = "On iteration " & CStr(j) & " of a possible " & frmFeasible.DefInstance.txtNumPoints.Text & ".  Often less than 1% of the 1st iteration is required."
 			For i = 0 To stats.n_var - 1
 				' Each coordinate is drawn uniformly between the current bounds, since Rnd returns

@@ -461,6 +461,7 @@ Module modFuncAnalyse
         End If
         'For each objective...
         For i = 0 To stats.n_obj - 1
+            ProgressMax = ProgressMax + 1
             frmProgress.DefInstance.progRegionAnalysis.Value = ProgressMax
             System.Windows.Forms.Application.DoEvents()
             If frmProgress.DefInstance.StopNow = True Then Exit For
@@ -577,8 +578,13 @@ Module modFuncAnalyse
         ' an error.
         If frmFeasible.DefInstance.CalledFrom <> "" Then Exit Sub
 
-        ' txtNumPoints must hold an integer within Short range; CShort raises otherwise.
-        NumIterations = CShort(frmFeasible.DefInstance.txtNumPoints.Text)
+        ' txtNumPoints must hold an integer within Short range; otherwise Status stays -1.
+        Dim tempIter As Short
+        If Not Short.TryParse(frmFeasible.DefInstance.txtNumPoints.Text, tempIter) Then
+            frmFeasible.DefInstance.Hide()
+            Exit Sub
+        End If
+        NumIterations = tempIter
         Breakout = False
         For m = 0 To NumIterations - 1
             frmFeasible.DefInstance.lblProgress.Text = _
@@ -1247,8 +1253,8 @@ retry_1:
     End Function
     ''' <summary>
     ''' Builds AnalyzeFunc, with sampled constraints first and then every objective, and assigns
-    ''' effectiveness slots. arrayctr advances for every constraint, so slot k of the constraint
-    ''' part belongs to constraint k, and the return value equals stats.n_con.
+    ''' effectiveness slots. arrayctr advances only for sampled constraints, so the return value
+    ''' is the number of sampled constraints.
     ''' </summary>
     Private Function GetAnalyzeFuncsList() As Integer
         Dim regions, i, arrayctr, EQCtr, NEQCtr As Integer
@@ -1288,8 +1294,8 @@ retry_1:
                                 NEQCtr = NEQCtr + 1
                         End Select
                     End If
+                    arrayctr = arrayctr + 1
                 End If
-                arrayctr = arrayctr + 1
             Next
         End If
 

@@ -26,10 +26,10 @@ solve m using nlp minimizing z;
 
 	''' <summary>
 	''' Loads the model, analyses its constraints, puts the convex ones in the sampling enclosure
-	''' (Maximum Analysis), ignores lin, and analyses the enclosure, answering frmFeasible's OK (the
+	''' (Maximum Analysis), ignores lin (or the constraint given), and analyses the enclosure, answering frmFeasible's OK (the
 	''' form is only hidden, so a later run shows it without a Shown event).
 	''' </summary>
-	Private Shared Sub AnalyzeEnclosure()
+	Private Shared Sub AnalyzeEnclosure(Optional ByVal ignored As Integer = 1)
 		AnalysisTests.Retrieve(Model)
 		frmMain.DefInstance.mnuWSConstraints_Click(Nothing, EventArgs.Empty)
 		Dim c As frmSortConstraints = frmSortConstraints.DefInstance
@@ -39,7 +39,7 @@ solve m using nlp minimizing z;
 		Dim s As frmChangeSamplingBehavior = frmChangeSamplingBehavior.DefInstance
 		Dim ignore As EventHandler = Sub() s.optIgnore.Checked = True
 		AddHandler s.Shown, ignore
-		GlobalCurrentConstraint = 1
+		GlobalCurrentConstraint = ignored
 		ModalAnswers.Queue("Save and Exit")
 		c.cmdAction.PerformClick()
 		RemoveHandler s.Shown, ignore
@@ -64,6 +64,16 @@ solve m using nlp minimizing z;
 			Assert.Equal({c_IsRedundant, c_IsRedundant, c_IsRedundant, c_IsRedundant}, {CInt(Varb(0).LoRedund), CInt(Varb(0).UpRedund), CInt(Varb(1).LoRedund), CInt(Varb(1).UpRedund)})
 			Assert.Equal({"0.0000", "1.0000"}, {Con(3).Effectiveness, Con(4).Effectiveness})
 			Assert.InRange(CDbl(Con(5).Effectiveness), 0.01, 0.5)
+		End Sub)
+	End Sub
+
+	''' <summary>An ignored last constraint leaves no empty slot behind the analysed ones.</summary>
+	<Fact>
+	Public Sub EnclosureAnalysisWithTheLastConstraintIgnored()
+		ProgramThread.Run(Sub()
+			AnalyzeEnclosure(5)
+			Assert.True(frmConvexEnclosureResults.DefInstance.Visible)
+			Assert.Equal({"0.0000", "1.0000"}, {Con(3).Effectiveness, Con(4).Effectiveness})
 		End Sub)
 	End Sub
 
