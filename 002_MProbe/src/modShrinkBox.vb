@@ -559,6 +559,11 @@ NextVar:
             If Varb(iv).Type <> VariableConst.Binary Then
                 ' Binary variables and ranges of 1 unit or less are left alone.
                 If Varb(iv).CurBound.upr - Varb(iv).CurBound.lwr > 1 Then
+                    If Varb(iv).CurBound.upr - Varb(iv).CurBound.lwr > 1000000000.0# Then
+                        MaxShrink = 0.9
+                    Else
+                        MaxShrink = 0.3
+                    End If
                     saveValue = Varb(iv).CurBound.upr
                     TestValue = Varb(iv).CurBound.lwr + (1 - MaxShrink) * (Varb(iv).CurBound.upr - Varb(iv).CurBound.lwr)
                     ' Each accepted cut recomputes TestValue from the narrower range, so the cuts
