@@ -26,8 +26,9 @@ solve m using nlp minimizing z;
 
 	''' <summary>
 	''' Loads the model, analyses its constraints, puts the convex ones in the sampling enclosure
-	''' (Maximum Analysis), ignores lin (or the constraint given), and analyses the enclosure, answering frmFeasible's OK (the
-	''' form is only hidden, so a later run shows it without a Shown event).
+	''' (Maximum Analysis), ignores lin (or the constraint given), and analyses the enclosure,
+	''' answering frmFeasible's OK (the form is only hidden, so a later run shows it without a
+	''' Shown event).
 	''' </summary>
 	Private Shared Sub AnalyzeEnclosure(Optional ByVal ignored As Integer = 1)
 		AnalysisTests.Retrieve(Model)
