@@ -585,11 +585,11 @@ Partial Friend Class frmProfile
     Private Sub fgrdProfilePoints_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrdProfilePoints.CurrentCellChanged
         Dim row As Integer
         row = fgrdProfilePoints.CurrentRowIndex
-        ' Row 0 is never kept as the current row. The selection moves to row 1, and the label
-        ' names that row's variable.
-        If row < 1 Then
-            fgrdProfilePoints.Select(1)
-            row = 1
+        ' Row 0 holds the first variable. With no current row the selection moves to row 0, and
+        ' the label names that row's variable.
+        If row < 0 Then
+            fgrdProfilePoints.Select(0)
+            row = 0
         End If
         lblSelectedVariable.Text = "Selected variable: " & Varb(MyVariable(row)).name
 

@@ -64,6 +64,9 @@ solve m using nlp minimizing z;
 			Assert.Equal(101, values.Length)
 			Assert.InRange(Enumerable.Range(0, 101).Max(Function(i) Math.Abs(values(i) - (-1 + i / 50) ^ 2)), 0, 1.0E-12)
 			Assert.Equal({"2E+00", "0"}, {prof.lblLineLength.Text, prof.lblNumErrors.Text})
+			' A click in the points grid's first row selects par's only variable.
+			prof.fgrdProfilePoints.CurrentCell = New DataGridCell(0, 3)
+			Assert.Equal("Selected variable: x", prof.lblSelectedVariable.Text)
 		End Sub)
 	End Sub
 
